@@ -29,7 +29,7 @@ Partial Public Class FrmMain
     ''' Dispatches on the clicked command's name. Any exception becomes a message box. The upgrade
     ''' steps run without a transaction, so rows written before a failure stay in the new file.
     ''' </summary>
-    Private Sub 文件_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs)
+    Private Sub 文件_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 打开账套.Click, 升级2008账套.Click, 退出.Click
         Try
             Dim strControlname As String = e.CallerLink.Command.Name
             Select Case strControlname

@@ -51,6 +51,7 @@ Partial Class FrmMain
         Me.文件 = New C1.Win.C1Command.C1CommandMenu()
         Me.C1CommandLink3 = New C1.Win.C1Command.C1CommandLink()
         Me.C1CommandLink7 = New C1.Win.C1Command.C1CommandLink()
+        Me.C1CommandLink10 = New C1.Win.C1Command.C1CommandLink()
         Me.退出 = New C1.Win.C1Command.C1Command()
         Me.帮助手册 = New C1.Win.C1Command.C1Command()
         Me.得实集团网站 = New C1.Win.C1Command.C1Command()
@@ -192,7 +193,7 @@ Partial Class FrmMain
         '
         '文件
         '
-        Me.文件.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink3, Me.C1CommandLink7})
+        Me.文件.CommandLinks.AddRange(New C1.Win.C1Command.C1CommandLink() {Me.C1CommandLink3, Me.C1CommandLink10, Me.C1CommandLink7})
         Me.文件.HideNonRecentLinks = False
         Me.文件.Name = "文件"
         Me.文件.Text = "文件(&F)"
@@ -207,6 +208,10 @@ Partial Class FrmMain
         Me.C1CommandLink7.Command = Me.退出
         Me.C1CommandLink7.Delimiter = True
         Me.C1CommandLink7.SortOrder = 1
+        '
+        'C1CommandLink10
+        '
+        Me.C1CommandLink10.Command = Me.升级2008账套
         '
         '退出
         '

@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class FrmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-    Private Sub 右侧菜单_LinkClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.C1TopicBarClickEventArgs)
+    Private Sub 右侧菜单_LinkClick(ByVal sender As Object, ByVal e As C1.Win.C1Command.C1TopicBarClickEventArgs) Handles 票据打印.LinkClick
         Try
             Select Case e.Link.Text
                 Case Is = "票据查询"
@@ -321,7 +321,7 @@ Partial Public Class FrmMain
                                         MsgBox("模板名称""" & Fm在线模板.Dlg & """无效！", MsgBoxStyle.Exclamation)
                                         Exit Sub
                                     End If
-                                    My.Computer.Network.DownloadFile("http://templates.example/adminpjt/upload/artpic/" & Fm在线模板.Dlg & ".TIS", Fm在线模板.Dlg & ".TIS", "", "", False, 10000, True)
+                                    My.Computer.Network.DownloadFile(My.Settings.模板下载地址 & Fm在线模板.Dlg & ".TIS", Fm在线模板.Dlg & ".TIS", "", "", False, 10000, True)
                                     Import(Fm在线模板.Dlg & ".TIS")
                                     C1DockingTab1_SelectedIndexChanged(sender, e)
                                     My.Computer.FileSystem.DeleteFile(Fm在线模板.Dlg & ".TIS")
@@ -354,7 +354,7 @@ Partial Public Class FrmMain
                             Cmd.ExecuteNonQuery()
 
                             wc.Credentials = New System.Net.NetworkCredential("YOUR_FTP_USER", "YOUR_FTP_PASSWORD")
-                            wc.UploadFile("ftp://203.0.113.4/httpdocs/UploadTIS/" & Format(Date.Today, "yyyyMMdd") & CInt(Rnd() * 1000000).ToString & ".TIS", "STOR", "TEMP.TIS")
+                            wc.UploadFile(My.Settings.模板上传地址 & Format(Date.Today, "yyyyMMdd") & CInt(Rnd() * 1000000).ToString & ".TIS", "STOR", "TEMP.TIS")
                             wc.Dispose()
                             If My.Computer.FileSystem.FileExists("TEMP.TIS") = True Then My.Computer.FileSystem.DeleteFile("TEMP.TIS")
                             MsgBox("共享我的模板成功！", MsgBoxStyle.Information)
