@@ -1,0 +1,22 @@
+Public Class StartTests
+    <Fact>
+    Public Sub LogsInAndShowsFoldersAndTemplates()
+        StartAndLogin("INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','支票')")
+        Assert.True(Forms.FrmMain.Visible)
+        Assert.Equal("系统管理员", Forms.FrmMdi.操作员.Text)
+        Assert.Equal("2009年01月", Forms.FrmMdi.当前期间.Text)
+        Assert.Equal("示例单位", Forms.FrmMdi.单位名称.Text)
+        Assert.Equal(0, Forms.FrmMain.C1DockingTab1.FindPage("常用票据"))
+        Assert.Equal("支票", Forms.FrmMain.MyFlex.Item(0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        StartAndLogin()
+        Forms.FrmLogin.Show()
+        Forms.FrmLogin.TextBox1.Text = "wrong"
+        Answering(Sub() Forms.FrmLogin.BtnOK.PerformClick())
+        Assert.Contains(Messages, Function(m) m.Contains("密码错误"))
+        Assert.True(Forms.FrmLogin.Visible)
+    End Sub
+End Class
