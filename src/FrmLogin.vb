@@ -98,7 +98,7 @@ Public Class FrmLogin
             FrmMain.MdiParent = FrmMdi
             FrmMain.WindowState = FormWindowState.Maximized
             FrmMain.Show()
-            Me.Close()
+            Me.Hide()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -106,6 +106,14 @@ Public Class FrmLogin
 
     Private Sub BtnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
         Me.Close()
-        If SystemCon Is Nothing Then FrmMdi.Close()
+    End Sub
+
+    ''' <summary>The form only hides, as it keeps SystemCon; without a login the program ends.</summary>
+    Private Sub FrmLogin_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+            If SystemCon Is Nothing Then FrmMdi.Close()
+        End If
     End Sub
 End Class

@@ -5,9 +5,9 @@ Partial Public Class Frm资料表
 
     Dim Cmd As OleDbCommand ''/声明一个Command变量
     Dim Myreader As OleDbDataReader ''\声明DataReader变量
-    Dim LeftAlign As StringFormat '''左对齐
-    Dim RightAlign As StringFormat '''右对齐
-    Dim CenterAlign As StringFormat ''居中
+    Dim LeftAlign As New StringFormat '''左对齐
+    Dim RightAlign As New StringFormat '''右对齐
+    Dim CenterAlign As New StringFormat ''居中
     Public PageNo As Integer '标识增当前页
     Public ColBegin As Integer '标识每页开始列
     Public RowBegin As Integer '标识每页开始行

@@ -5,7 +5,7 @@ Partial Public Class Frm资料表
 
     Dim Dv As DataView
     Dim NewPage As Boolean
-    Dim LinePen As System.Drawing.Pen
+    Dim LinePen As New System.Drawing.Pen(System.Drawing.Color.Black)
 
     ''' <summary>
     ''' Draws one printed page and saves where the next page resumes in PageNo, ColBegin, RowBegin

@@ -210,6 +210,17 @@ Namespace Global.C1.Win.C1Command
         Public Property VisualStyle As VisualStyle
         Public Property VisualStyleBase As VisualStyle
 
+        ''' <summary>Only the tab strip shows; the pages' content is the control beside it.</summary>
+        Public Shadows Property Dock As DockStyle
+            Get
+                Return MyBase.Dock
+            End Get
+            Set(ByVal value As DockStyle)
+                MyBase.Dock = If(value = DockStyle.Fill, If(Alignment = TabAlignment.Bottom, DockStyle.Bottom, DockStyle.Top), value)
+                Height = 28
+            End Set
+        End Property
+
         ''' <summary>The designer sets an index before any page exists; it is kept only where a page is.</summary>
         Public Shadows Property SelectedIndex As Integer
             Get

@@ -5,6 +5,7 @@ Imports Mono.Data.Sqlite
 ''' <summary>Runs the program in this process: a fresh account set, a login, and answers to its dialogs.</summary>
 Friend Module Program
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Dialogs As New List(Of Form)
 
     ''' <summary>The program's default form instances.</summary>
     Public ReadOnly Property Forms As 得实票据通.My.MyProject.MyForms
@@ -66,12 +67,13 @@ Friend Module Program
 
     ''' <summary>
     ''' Runs body while another thread answers each modal dialog in turn: an answer is text for the
-    ''' dialog's text box (an InputBox) then OK, or "OK"/"Cancel". The texts of message boxes are
+    ''' dialog's text box (an InputBox or a file dialog) then OK, "OK"/"Cancel", or an Action(Of Form). The texts of message boxes are
     ''' kept in Messages.
     ''' </summary>
-    Public Sub Answering(ByVal body As Action, ByVal ParamArray answers() As String)
+    Public Sub Answering(ByVal body As Action, ByVal ParamArray answers() As Object)
         Messages.Clear()
-        Dim queue As New Queue(Of String)(answers)
+        Dialogs.Clear()
+        Dim queue As New Queue(Of Object)(answers)
         Dim done As Boolean
         Dim main As Form = Forms.FrmMdi
         Dim handled As New HashSet(Of Form)
@@ -94,18 +96,21 @@ Friend Module Program
         End Try
     End Sub
 
-    Private Sub AnswerOne(ByVal handled As HashSet(Of Form), ByVal queue As Queue(Of String))
+    Private Sub AnswerOne(ByVal handled As HashSet(Of Form), ByVal queue As Queue(Of Object))
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
             handled.Add(f)
-            Dim answer As String = If(queue.Count > 0, queue.Dequeue(), "OK")
-            If f.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(String.Join(" ", f.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) Convert.ToString(x.GetValue(f)))))
+            Dialogs.Add(f)
+            Dim answer As Object = If(queue.Count > 0, queue.Dequeue(), "OK")
+            If TypeOf answer Is Action(Of Form) Then
+                CType(answer, Action(Of Form))(f)
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(Convert.ToString(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
                 f.DialogResult = If(answer = "Cancel", DialogResult.Cancel, DialogResult.OK)
             ElseIf answer = "Cancel" Then
                 f.DialogResult = DialogResult.Cancel
             Else
-                Dim box As TextBox = All(f).OfType(Of TextBox).FirstOrDefault()
+                Dim box As Control = If(All(f).OfType(Of TextBox).FirstOrDefault(), All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList))
                 If box IsNot Nothing AndAlso answer <> "OK" Then box.Text = answer
                 Dim ok As Button = If(TryCast(f.AcceptButton, Button), All(f).OfType(Of Button).FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK))
                 If ok IsNot Nothing Then ok.PerformClick() Else f.DialogResult = DialogResult.OK
