@@ -277,6 +277,15 @@ Namespace Global.C1.Win.C1Command
         End Sub
     End Class
 
+    ''' <summary>A link that leaves the focus where it was, as the commands read it.</summary>
+    Friend Class TopicLinkLabel
+        Inherits LinkLabel
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
+            TabStop = False
+        End Sub
+    End Class
+
     ''' <summary>Each page as a bold caption over its links; clicking a link raises LinkClick.</summary>
     Public Class C1TopicBar
         Inherits FlowLayoutPanel
@@ -305,7 +314,7 @@ Namespace Global.C1.Win.C1Command
                 caption.Font = New Font(Font, FontStyle.Bold)
                 Controls.Add(caption)
                 For Each link As C1TopicLink In page.Links
-                    Dim shown As New LinkLabel
+                    Dim shown As New TopicLinkLabel
                     shown.Text = link.Text
                     shown.AutoSize = True
                     Dim clicked As C1TopicLink = link

@@ -6,6 +6,7 @@ Imports Mono.Data.Sqlite
 Friend Module Program
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Dialogs As New List(Of Form)
+    Private ReadOnly Seen As New HashSet(Of Form)
 
     ''' <summary>The program's default form instances.</summary>
     Public ReadOnly Property Forms As 得实票据通.My.MyProject.MyForms
@@ -99,6 +100,11 @@ Friend Module Program
     Private Sub AnswerOne(ByVal handled As HashSet(Of Form), ByVal queue As Queue(Of Object))
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Modal OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
+            ' A dialog is answered once it has been seen shown before, so its own Shown work is done.
+            If Not Seen.Contains(f) Then
+                Seen.Add(f)
+                Continue For
+            End If
             handled.Add(f)
             Dialogs.Add(f)
             Dim answer As Object = If(queue.Count > 0, queue.Dequeue(), "OK")

@@ -1,0 +1,97 @@
+Public Class TemplateTests
+    Private Const Setup As String = "INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','支票');" &
+        "INSERT INTO 模板明细表(票据模板名称,控件名称) VALUES ('支票','金额');" &
+        "CREATE TABLE [票据查询_支票] (ID INTEGER PRIMARY KEY AUTOINCREMENT, 金额 DOUBLE);" &
+        "INSERT INTO [票据查询_支票](金额) VALUES (12.5)"
+
+    Private Sub Link(ByVal text As String, ByVal ParamArray answers() As Object)
+        Answering(Sub() ClickLink(Forms.FrmMain.票据打印, text), answers)
+    End Sub
+
+    <Fact>
+    Public Sub FoldersAreMadeRenamedAndDeleted()
+        StartAndLogin(Setup)
+        Link("新建票夹", "发票")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 票据种类表 WHERE 票据种类='发票'"))
+        Link("新建票夹", "发票")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 票据种类表 WHERE 票据种类='发票'"))
+        Assert.Equal(2, Forms.FrmMain.C1DockingTab1.TabPages.Count)
+        Forms.FrmMain.C1DockingTab1.SelectedIndex = 0
+        Forms.FrmMain.C1DockingTab1.Select()
+        Link("重命名", "支出票据")
+        Assert.Equal("支出票据", Db("SELECT 票据种类 FROM 票据模板表 WHERE 票据模板名称='支票'"))
+        Link("删除票夹", "OK")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 票据模板表"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 模板明细表"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='票据查询_支票'"))
+    End Sub
+
+    <Fact>
+    Public Sub NewTemplateOpensItsDesignAndRefusesAnEmptyName()
+        StartAndLogin(Setup)
+        Link("新建票据", New Action(Of Form)(Sub(f)
+                                              CType(f, 得实票据通.Frm新建票据).BtnOK.PerformClick()
+                                              CType(f, 得实票据通.Frm新建票据).模板名称.Text = "收据"
+                                              CType(f, 得实票据通.Frm新建票据).BtnOK.PerformClick()
+                                          End Sub))
+        Assert.Contains(Messages, Function(m) m.Contains("不能为空"))
+        Assert.Equal("常用票据", Db("SELECT 票据种类 FROM 票据模板表 WHERE 票据模板名称='收据'"))
+        Assert.Equal("票据设计 - 收据", Forms.Frm票据设计.Text)
+        Assert.True(Forms.Frm票据设计.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPasteMakesANumberedCopyAndRenameAndDeleteFollow()
+        StartAndLogin(Setup)
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("复制票据")
+        Link("粘贴票据")
+        Assert.Equal("常用票据", Db("SELECT 票据种类 FROM 票据模板表 WHERE 票据模板名称='支票(2)'"))
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(2)'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_支票(2)]"))
+        Assert.Equal("支票(2)", Forms.FrmMain.MyFlex.Item(0, 1))
+        Forms.FrmMain.Activate()
+        Forms.FrmMain.MyFlex.Select()
+        Forms.FrmMain.MyFlex.ColSel = 1
+        Pump()
+        Assert.True(Forms.FrmMain.MyFlex.Focused)
+        Link("重命名", "支票")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='支票(2)'"))
+        Forms.FrmMain.MyFlex.Select()
+        Link("重命名", "转账支票")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='转账支票'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_转账支票]"))
+        Link("删除票据", "OK")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='转账支票'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='票据查询_转账支票'"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportThenImportGivesTheTemplateAgain()
+        StartAndLogin(Setup)
+        Dim file As String = Path.Combine(Dir, "支票.TIS")
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("导出模板", file, "OK")
+        Assert.Equal(1L, Sql(file, "SELECT COUNT(*) FROM 模板明细表"))
+        Assert.Equal(0L, Sql(file, "SELECT COUNT(*) FROM 票据查询"))
+        Forms.FrmMain.Import(file)
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(2)'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_支票(2)]"))
+    End Sub
+
+    <Fact>
+    Public Sub QueryAndBatchShowTheirTablesButNotForATemplateWithAnAccount()
+        StartAndLogin(Setup)
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("票据查询")
+        Assert.Equal("票据查询 - 支票", Forms.Frm票据查询.Text)
+        Assert.Equal(2, Forms.Frm票据查询.C1FlexGrid1.Rows.Count)
+        Link("批量套打")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM [批量套打_支票]"))
+        Db("INSERT INTO 票据账户(票据模板名称) VALUES ('支票')")
+        Link("票据查询")
+        Assert.Contains(Messages, Function(m) m.Contains("票据管理"))
+        Link("多票联查")
+        Assert.Equal("多票联查", Forms.Frm票据查询.Text)
+    End Sub
+End Class
