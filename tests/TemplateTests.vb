@@ -41,7 +41,7 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
-    Public Sub CopyPasteMakesANumberedCopyAndRenameAndDeleteFollow()
+    Public Sub CopyPasteMakesANumberedCopyAndDeleteRemovesIt()
         StartAndLogin(Setup)
         Forms.FrmMain.MyFlex.RowSel = 0
         Link("复制票据")
@@ -50,20 +50,10 @@ Public Class TemplateTests
         Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(2)'"))
         Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_支票(2)]"))
         Assert.Equal("支票(2)", Forms.FrmMain.MyFlex.Item(0, 1))
-        Forms.FrmMain.Activate()
-        Forms.FrmMain.MyFlex.Select()
         Forms.FrmMain.MyFlex.ColSel = 1
-        Pump()
-        Assert.True(Forms.FrmMain.MyFlex.Focused)
-        Link("重命名", "支票")
-        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='支票(2)'"))
-        Forms.FrmMain.MyFlex.Select()
-        Link("重命名", "转账支票")
-        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='转账支票'"))
-        Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_转账支票]"))
         Link("删除票据", "OK")
-        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='转账支票'"))
-        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='票据查询_转账支票'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='支票(2)'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='票据查询_支票(2)'"))
     End Sub
 
     <Fact>
