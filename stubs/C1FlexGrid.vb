@@ -143,7 +143,7 @@ Namespace Global.C1.Win.C1FlexGrid
 
     Public Class RowCollection
         Private ReadOnly Grid As C1FlexGrid
-        Friend mCount As Integer = 1
+        Private mCount As Integer = 1
         Private mFixed As Integer = 1
         Public Property MinSize As Integer
         Public Property MaxSize As Integer
@@ -340,9 +340,12 @@ Namespace Global.C1.Win.C1FlexGrid
             End If
         End Sub
 
-        ''' <summary>Shows the whole model: the header rows as column captions, the rest as rows.</summary>
+        ''' <summary>Shows the whole model: the header rows as column captions, the rest as rows. Cells outside the rows and columns are dropped.</summary>
         Friend Sub ShowAll()
             If Showing Then Return
+            For Each key As Long In Cells.Keys.ToList()
+                If key \ 65536 >= Rows.Count OrElse key Mod 65536 >= Cols.Count Then Cells.Remove(key)
+            Next
             Showing = True
             Try
                 MyBase.Rows.Clear()

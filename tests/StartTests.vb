@@ -11,6 +11,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AnotherFolderShowsOnlyItsOwnTemplates()
+        StartAndLogin("INSERT INTO 票据种类表 VALUES ('发票');" &
+                      "INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','A'),('常用票据','B'),('常用票据','C'),('常用票据','D'),('常用票据','E'),('常用票据','F'),('发票','收据')")
+        Forms.FrmMain.C1DockingTab1.SelectedIndex = Forms.FrmMain.C1DockingTab1.FindPage("常用票据")
+        Assert.Equal("F", Forms.FrmMain.MyFlex.Item(1, 0))
+        Forms.FrmMain.C1DockingTab1.SelectedIndex = Forms.FrmMain.C1DockingTab1.FindPage("发票")
+        Assert.Equal(1, Forms.FrmMain.MyFlex.Rows.Count)
+        Assert.Equal("收据", Forms.FrmMain.MyFlex.Item(0, 0))
+        Assert.Null(Forms.FrmMain.MyFlex.Item(0, 1))
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordIsRefused()
         StartAndLogin()
         Forms.FrmLogin.Show()
