@@ -143,7 +143,8 @@ Partial Public Class Frm资料表
                         Cmd.Parameters.AddWithValue("@表名", 表名)
                         Cmd.Parameters.AddWithValue("@列名", Old)
                         Fm.列名.Text = Old
-                        Fm.类型.Text = If(Convert.ToString(Cmd.ExecuteScalar) = "", "文本", Cmd.ExecuteScalar)
+                        Dim OldType As String = Convert.ToString(Cmd.ExecuteScalar)
+                        Fm.类型.Text = If(OldType = "", "文本", OldType)
                     Else
                         Fm.类型.Text = "文本"
                     End If

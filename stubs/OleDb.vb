@@ -9,10 +9,6 @@ Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
 
-    Public Enum OleDbSchemaGuidKind
-        Tables
-    End Enum
-
     Public NotInheritable Class OleDbSchemaGuid
         Public Shared ReadOnly Tables As Guid = New Guid("c8b52229-5cf3-11ce-ade5-00aa0044773d")
     End Class
@@ -39,12 +35,6 @@ Namespace Global.System.Data.OleDb
             End Get
         End Property
 
-        Public ReadOnly Property State As ConnectionState
-            Get
-                Return If(Sqlite Is Nothing, ConnectionState.Closed, ConnectionState.Open)
-            End Get
-        End Property
-
         Public Sub Open()
             If Not IO.File.Exists(Jet.PathOf(File)) Then Throw New IO.FileNotFoundException("找不到文件 '" & File & "'", File)
             Sqlite = New SqliteConnection("Data Source=" & Jet.PathOf(File))
@@ -65,11 +55,10 @@ Namespace Global.System.Data.OleDb
         Public Function GetOleDbSchemaTable(ByVal schema As Guid, ByVal restrictions As Object()) As DataTable
             Dim dt As New DataTable
             dt.Columns.Add("TABLE_NAME", GetType(String))
-            dt.Columns.Add("TABLE_TYPE", GetType(String))
             Using cmd As New SqliteCommand("SELECT name FROM sqlite_master WHERE type='table' AND name NOT LIKE 'sqlite\_%' ESCAPE '\' ORDER BY name", Sqlite)
                 Using r As SqliteDataReader = cmd.ExecuteReader()
                     While r.Read()
-                        dt.Rows.Add(r.GetString(0), "TABLE")
+                        dt.Rows.Add(r.GetString(0))
                     End While
                 End Using
             End Using
@@ -77,29 +66,19 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
-    Public Class OleDbParameter
-        Public Property ParameterName As String
-        Public Property Value As Object
-    End Class
-
     Public Class OleDbParameterCollection
-        Inherits List(Of OleDbParameter)
+        Inherits List(Of Object)
 
         ''' <summary>Bound to the ? marks in order, whatever the name.</summary>
-        Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
-            Dim p As New OleDbParameter With {.ParameterName = name, .Value = value}
-            Add(p)
-            Return p
-        End Function
+        Public Sub AddWithValue(ByVal name As String, ByVal value As Object)
+            Add(value)
+        End Sub
     End Class
 
     Public Class OleDbCommand
         Public Property CommandText As String
         Public Property Connection As OleDbConnection
         Public ReadOnly Property Parameters As New OleDbParameterCollection
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal commandText As String, ByVal connection As OleDbConnection)
             Me.CommandText = commandText
@@ -124,7 +103,6 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbDataReader
-        Implements IDisposable
         Private ReadOnly Names As New List(Of String)
         Friend ReadOnly Types As New List(Of Type)
         Friend ReadOnly Rows As New List(Of Object())
@@ -194,10 +172,6 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Index = Rows.Count
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Close()
         End Sub
     End Class
 
@@ -275,32 +249,30 @@ Namespace Global.System.Data.OleDb
         Function Execute(Of T)(ByVal cmd As OleDbCommand, ByVal action As Func(Of SqliteCommand, T)) As T
             Dim con As SqliteConnection = cmd.Connection.Sqlite
             If con Is Nothing Then Throw New InvalidOperationException("ExecuteReader 要求已打开且可用的连接。连接的当前状态为已关闭。")
-            Dim aliases As New List(Of String)
+            ' Each other file named as [;DATABASE=file;...]. is attached once for this command.
+            Dim aliases As New Dictionary(Of String, String)
             Try
                 Dim sql As String = Regex.Replace(cmd.CommandText, "\[;DATABASE=([^;\]]*)[^\]]*\]\.", Function(m)
-                                                                                                   Attached += 1
-                                                                                                   Dim name As String = "jetdb" & Attached
-                                                                                                   Run(con, "ATTACH DATABASE '" & PathOf(m.Groups(1).Value).Replace("'", "''") & "' AS " & name)
-                                                                                                   aliases.Add(name)
-                                                                                                   Return name & "."
+                                                                                                   Dim file As String = PathOf(m.Groups(1).Value)
+                                                                                                   If Not aliases.ContainsKey(file) Then
+                                                                                                       Attached += 1
+                                                                                                       aliases(file) = "jetdb" & Attached
+                                                                                                       Run(con, "ATTACH DATABASE '" & file.Replace("'", "''") & "' AS " & aliases(file))
+                                                                                                   End If
+                                                                                                   Return aliases(file) & "."
                                                                                                End Function, RegexOptions.IgnoreCase)
                 Dim statements As List(Of String) = Translate(con, sql)
-                Dim result As T = Nothing
-                For Each statement As String In statements
-                    Using c As New SqliteCommand(statement, con)
-                        If statement Is statements.Last() Then
-                            For Each p As OleDbParameter In cmd.Parameters
-                                c.Parameters.Add(New SqliteParameter With {.Value = Bind(p.Value)})
-                            Next
-                            result = action(c)
-                        Else
-                            c.ExecuteNonQuery()
-                        End If
-                    End Using
+                For i As Integer = 0 To statements.Count - 2
+                    Run(con, statements(i))
                 Next
-                Return result
+                Using c As New SqliteCommand(statements.Last(), con)
+                    For Each value As Object In cmd.Parameters
+                        c.Parameters.Add(New SqliteParameter With {.Value = Bind(value)})
+                    Next
+                    Return action(c)
+                End Using
             Finally
-                For Each name As String In aliases
+                For Each name As String In aliases.Values
                     Run(con, "DETACH DATABASE " & name)
                 Next
             End Try
