@@ -64,9 +64,67 @@ Public Class TemplateTests
         Link("导出模板", file, "OK")
         Assert.Equal(1L, Sql(file, "SELECT COUNT(*) FROM 模板明细表"))
         Assert.Equal(0L, Sql(file, "SELECT COUNT(*) FROM 票据查询"))
-        Forms.FrmMain.Import(file)
+        Link("导入模板", file, "OK")
         Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(2)'"))
         Assert.Equal(0L, Db("SELECT COUNT(*) FROM [票据查询_支票(2)]"))
+        Link("批量导入模板", file, "OK")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(3)'"))
+    End Sub
+
+    <Fact>
+    Public Sub RenameTemplateTakesItsTablesAndRefusesADuplicate()
+        StartAndLogin(Setup & ";INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','收据')")
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Forms.FrmMain.MyFlex.Focus()
+        Link("重命名", "现金支票")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='现金支票'"))
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM [票据查询_现金支票]"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='票据查询_支票'"))
+        Link("重命名", "收据")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 票据模板表 WHERE 票据模板名称='现金支票'"))
+        Assert.Equal("现金支票", Forms.FrmMain.MyFlex.Item(0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub CutThenPasteMovesTheTemplateToAnotherFolder()
+        StartAndLogin(Setup & ";INSERT INTO 票据种类表 VALUES ('发票')")
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("剪切票据")
+        Forms.FrmMain.C1DockingTab1.SelectedIndex = Forms.FrmMain.C1DockingTab1.FindPage("发票")
+        Link("粘贴票据")
+        Assert.Equal("发票", Db("SELECT 票据种类 FROM 票据模板表 WHERE 票据模板名称='支票'"))
+        Assert.Equal("支票", Forms.FrmMain.MyFlex.Item(0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub OnlineSearchImportsFromTheTemplateServerAndShareUploads()
+        StartAndLogin(Setup)
+        Dim www As String = Path.Combine(Dir, "www", "adminpjt", "upload", "artpic")
+        Dim ftp As String = Path.Combine(Dir, "ftp", "httpdocs", "UploadTIS")
+        Directory.CreateDirectory(www)
+        Directory.CreateDirectory(ftp)
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("导出模板", Path.Combine(www, "转账支票.TIS"), "OK")
+        得实票据通.My.MySettings.Default("模板下载地址") = "http://127.0.0.1:18765/adminpjt/upload/artpic/"
+        得实票据通.My.MySettings.Default("模板上传地址") = "ftp://127.0.0.1:12121/httpdocs/UploadTIS/"
+        Dim servers() As Diagnostics.Process = {Diagnostics.Process.Start("/usr/bin/python3", "-m http.server 18765 --bind 127.0.0.1 --directory " & Path.Combine(Dir, "www")),
+                                    Diagnostics.Process.Start("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 12121 -w -u YOUR_FTP_USER -P YOUR_FTP_PASSWORD -d " & Path.Combine(Dir, "ftp"))}
+        Try
+            Threading.Thread.Sleep(1500)
+            Link("在线搜索模板", "转账", New Action(Of Form)(Sub(f)
+                                                               Assert.Equal({"转账支票"}, CType(f, 得实票据通.Frm在线模板).ListBox1.Items.Cast(Of String)())
+                                                               CType(f, 得实票据通.Frm在线模板).BtnOK.PerformClick()
+                                                           End Sub), "OK", "OK")
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM 模板明细表 WHERE 票据模板名称='支票(2)'"))
+            Assert.Contains(Messages, Function(m) m.Contains("导入模板成功"))
+            Link("共享我的模板", "OK")
+            Assert.Contains(Messages, Function(m) m.Contains("共享我的模板成功"))
+            Assert.Equal(1L, Sql(Directory.GetFiles(ftp).Single(), "SELECT COUNT(*) FROM 模板明细表"))
+        Finally
+            For Each p As Diagnostics.Process In servers
+                If Not p.HasExited Then p.Kill()
+            Next
+        End Try
     End Sub
 
     <Fact>
