@@ -136,6 +136,8 @@ Public Class TemplateTests
         Assert.Equal(2, Forms.Frm票据查询.C1FlexGrid1.Rows.Count)
         Link("批量套打")
         Assert.Equal(0L, Db("SELECT COUNT(*) FROM [批量套打_支票]"))
+        Link("票据设计")
+        Assert.Equal("金额", Forms.Frm票据设计.C1FlexGrid1.Item(1, 1))
         Db("INSERT INTO 票据账户(票据模板名称) VALUES ('支票')")
         Link("票据查询")
         Assert.Contains(Messages, Function(m) m.Contains("票据管理"))
