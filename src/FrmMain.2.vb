@@ -204,7 +204,7 @@ Partial Public Class FrmMain
                                         End Select
                                         Cmd.ExecuteNonQuery()
                                     End If
-                                    strName &= JetName(DrTR("控件名称").ToString) & ","
+                                    strName &= JetName(DrTR("控件名称").ToString.TrimEnd(".")) & ","
                                     ' j restarts for every column, so the row count used below is
                                     ' the value count of the last column read. If that column is
                                     ' empty, no rows are inserted.

@@ -31,4 +31,25 @@ Public Class StartTests
         Assert.Contains(Messages, Function(m) m.Contains("密码错误"))
         Assert.True(Forms.FrmLogin.Visible)
     End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheMainWindow()
+        StartAndLogin()
+        Dim mdi As Form = Forms.FrmMdi
+        Answering(Sub() ClickItem(Forms.FrmMain.C1MainMenu1.Items, "退出"))
+        Assert.True(mdi.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub AnOperatorIsRefusedTheFunctionsBarredToHim()
+        StartAndLogin("INSERT INTO 系统登录表 VALUES ('出纳','', '新建票夹,出纳结账')")
+        Answering(Sub() ClickItem(Forms.FrmMain.C1MainMenu1.Items, "打开账套"))
+        Forms.FrmLogin.操作员.SelectedItem = "出纳"
+        Answering(Sub() Forms.FrmLogin.BtnOK.PerformClick())
+        Answering(Sub() ClickLink(Forms.FrmMain.票据打印, "新建票夹"), "OK", "发票")
+        Assert.Contains(Messages, Function(m) m.Contains("没有""新建票夹""的权限"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 票据种类表 WHERE 票据种类='发票'"))
+        Answering(Sub() ClickLink(Forms.FrmMain.票据打印, "删除票夹"), "Cancel")
+        Assert.Contains(Messages, Function(m) m.Contains("删除"))
+    End Sub
 End Class
