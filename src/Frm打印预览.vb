@@ -25,4 +25,15 @@ Public Class Frm打印预览
         Me.Controls.Add(Bar)
         Me.CancelButton = BtnCancel
     End Sub
+
+    ' Mono's preview leaves its own print controller on the document; the document then prints as it did before.
+    Dim Controller As Printing.PrintController
+
+    Private Sub Frm打印预览_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If PrintPreviewControl1.Document IsNot Nothing Then Controller = PrintPreviewControl1.Document.PrintController
+    End Sub
+
+    Private Sub Frm打印预览_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If Controller IsNot Nothing Then PrintPreviewControl1.Document.PrintController = Controller
+    End Sub
 End Class

@@ -346,6 +346,7 @@ Namespace Global.C1.Win.C1FlexGrid
             For Each key As Long In Cells.Keys.ToList()
                 If key \ 65536 >= Rows.Count OrElse key Mod 65536 >= Cols.Count Then Cells.Remove(key)
             Next
+            Dim row As Integer = RowSel, col As Integer = ColSel
             Showing = True
             Try
                 MyBase.Rows.Clear()
@@ -363,6 +364,8 @@ Namespace Global.C1.Win.C1FlexGrid
                 Showing = False
             End Try
             ShowColumns()
+            ' The selection stays where it was while that cell still exists.
+            If row - Rows.Fixed < MyBase.RowCount AndAlso col < MyBase.ColumnCount AndAlso MyBase.Columns(col).Visible Then CurrentCell = MyBase.Rows(row - Rows.Fixed).Cells(col)
         End Sub
 
         Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)

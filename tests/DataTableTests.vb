@@ -1,17 +1,146 @@
 Public Class DataTableTests
-    <Fact>
-    Public Sub ShowsTablesAndSavesANewRow()
-        StartAndLogin("INSERT INTO 资料总表(表名,列名,显示,数据类型,排序) VALUES ('客户','ID','0','整数',0),('客户','名称',NULL,NULL,1);" &
-                      "CREATE TABLE [资料表_客户] (ID INTEGER PRIMARY KEY AUTOINCREMENT, 名称 TEXT(255));" &
-                      "INSERT INTO [资料表_客户](名称) VALUES ('甲')")
+    Private Const Setup As String = "INSERT INTO 资料总表(表名,列名,显示,数据类型,排序) VALUES ('客户','ID','0','整数',0),('客户','名称',NULL,NULL,1),('客户','电话',NULL,NULL,2);" &
+        "CREATE TABLE [资料表_客户] (ID INTEGER PRIMARY KEY AUTOINCREMENT, 电话 TEXT(255), 名称 TEXT(255));" &
+        "INSERT INTO [资料表_客户](名称,电话) VALUES ('甲','3'),('乙','1'),('丙','2')"
+
+    ''' <summary>Starts, logs in and opens 资料表 from the 票据打印 panel.</summary>
+    Private Function Open(Optional ByVal more As String = "") As 得实票据通.Frm资料表
+        StartAndLogin(Setup & more)
         Answering(Sub() ClickLink(Forms.FrmMain.票据打印, "资料表"))
-        Dim fm = Forms.Frm资料表
+        Return Forms.Frm资料表
+    End Function
+
+    ''' <summary>Runs a command of Frm资料表's menus while the answers are given to its dialogs.</summary>
+    Private Sub Command(ByVal text As String, ByVal ParamArray answers() As Object)
+        Answering(Sub() ClickItem(Forms.Frm资料表.C1MainMenu1.Items, text), answers)
+    End Sub
+
+    Private Function Shown(ByVal fm As 得实票据通.Frm资料表) As String
+        Return String.Join(",", Enumerable.Range(1, fm.C1FlexGrid1.Rows.Count - 1).Select(Function(r) fm.C1FlexGrid1.GetDataDisplay(r, 1)))
+    End Function
+
+    <Fact>
+    Public Sub ShowsTablesAndSavesAddedAndDeletedRows()
+        Dim fm = Open()
         Assert.Equal("客户", fm.C1DockingTab1.SelectedTab.Text)
-        Assert.Equal("甲", fm.C1FlexGrid1.GetDataDisplay(1, 1))
+        Assert.Equal("名称", fm.C1FlexGrid1.GetDataDisplay(0, 1))
+        Assert.Equal("甲,乙,丙", Shown(fm))
         Assert.False(fm.C1FlexGrid1.Cols(0).Visible)
-        Answering(Sub() ClickItem(fm.C1ToolBar1.Items, "新增行"))
-        fm.C1FlexGrid1.Item(2, 1) = "乙"
-        Answering(Sub() ClickItem(fm.C1ToolBar1.Items, "保存"))
-        Assert.Equal(2L, Db("SELECT COUNT(*) FROM [资料表_客户]"))
+        Command("新增行")
+        fm.C1FlexGrid1.Item(4, 1) = "丁"
+        Command("取消")
+        Assert.Equal(4, fm.C1FlexGrid1.Rows.Count)
+        Command("新增行")
+        fm.C1FlexGrid1.Item(4, 1) = "丁"
+        fm.C1FlexGrid1.RowSel = 1
+        Command("删除行")
+        Command("保存")
+        Assert.Equal("乙,丙,丁", Convert.ToString(Db("SELECT group_concat(名称) FROM [资料表_客户]")))
+        Command("关闭")
+        Assert.True(fm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub TablesAreAddedRenamedAndDeleted()
+        Dim fm = Open()
+        Command("新增表", "供应商")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 资料总表 WHERE 表名='供应商' AND 列名='ID'"))
+        Assert.Equal("供应商", fm.C1DockingTab1.SelectedTab.Text)
+        Command("新增表", "客户")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 资料总表 WHERE 表名='客户' AND 列名='ID'"))
+        Command("修改表", "厂商")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 资料总表 WHERE 表名='供应商'"))
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name='资料表_厂商'"))
+        Command("删除表", "OK")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 资料总表 WHERE 表名='厂商'"))
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM sqlite_master WHERE name LIKE '资料表_厂商'"))
+        Assert.Equal(1, fm.C1DockingTab1.TabPages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ColumnsAreAddedRetypedHiddenAndDeleted()
+        Dim fm = Open()
+        Dim column = Function(name As String, type As String) New Action(Of Form)(Sub(f)
+                                                                                     CType(f, 得实票据通.Frm资料表_列).列名.Text = name
+                                                                                     CType(f, 得实票据通.Frm资料表_列).类型.Text = type
+                                                                                     CType(f, 得实票据通.Frm资料表_列).BtnOK.PerformClick()
+                                                                                 End Sub)
+        Command("新增列", column("", "文本"))
+        Assert.Contains(Messages, Function(m) m.Contains("不能为空"))
+        Command("新增列", column("金额", "实数"))
+        Assert.Equal("实数|3", Db("SELECT 数据类型 || '|' || 排序 FROM 资料总表 WHERE 表名='客户' AND 列名='金额'"))
+        Assert.Equal("金额", fm.C1FlexGrid1.GetDataDisplay(0, 3))
+        fm.C1FlexGrid1.ColSel = 2
+        Command("修改列", column("号码", "整数"))
+        Assert.Equal(3L, Db("SELECT 号码 FROM [资料表_客户] WHERE 名称='甲'"))
+        Assert.Equal("整数", Db("SELECT 数据类型 FROM 资料总表 WHERE 表名='客户' AND 列名='号码'"))
+        fm.C1FlexGrid1.ColSel = 1
+        Command("列属性")
+        Assert.Equal("0", Db("SELECT 显示 FROM 资料总表 WHERE 表名='客户' AND 列名='名称'"))
+        Assert.False(fm.C1FlexGrid1.Cols(1).Visible)
+        fm.C1FlexGrid1.ColSel = 3
+        Command("删除列", "OK")
+        Assert.Equal(0L, Db("SELECT COUNT(*) FROM 资料总表 WHERE 列名='金额'"))
+        Assert.DoesNotContain("金额", Convert.ToString(Db("SELECT sql FROM sqlite_master WHERE name='资料表_客户'")))
+    End Sub
+
+    <Fact>
+    Public Sub ExportThenImportAppendsTheRows()
+        Dim fm = Open()
+        Dim file As String = Path.Combine(Dir, "客户.txt")
+        Command("导出", file)
+        Assert.Equal("名称" & vbTab & "电话" & vbLf & "甲" & vbTab & "3" & vbLf & "乙" & vbTab & "1" & vbLf & "丙" & vbTab & "2", IO.File.ReadAllText(file))
+        Command("导入", file)
+        Assert.Equal(6L, Db("SELECT COUNT(*) FROM [资料表_客户]"))
+        Assert.Equal(2L, Db("SELECT COUNT(*) FROM [资料表_客户] WHERE 名称='甲' AND 电话='3'"))
+    End Sub
+
+    <Fact>
+    Public Sub SortFilterFindAndFreeze()
+        Dim fm = Open()
+        fm.C1FlexGrid1.ColSel = 2
+        Command("排序")
+        Assert.Equal("乙,丙,甲", Shown(fm))
+        Command("排序")
+        Assert.Equal("甲,丙,乙", Shown(fm))
+        fm.C1FlexGrid1.RowSel = 2
+        Command("过滤")
+        Assert.Equal("丙", Shown(fm))
+        Command("过滤")
+        Assert.Equal(3, fm.C1FlexGrid1.Rows.Count - 1)
+        fm.C1FlexGrid1.RowSel = 1
+        fm.C1FlexGrid1.ColSel = 1
+        Command("查找", "乙")
+        Assert.Equal("乙", fm.C1FlexGrid1.GetDataDisplay(fm.C1FlexGrid1.RowSel, fm.C1FlexGrid1.ColSel))
+        Command("冻结列", "2")
+        Assert.Equal(3, fm.C1FlexGrid1.Cols.Frozen)
+    End Sub
+
+    <Fact>
+    Public Sub PageSetupIsKeptAndAWideLongTablePrintsOnSeveralPages()
+        Dim fm = Open(";INSERT INTO 资料总表(表名,列名,排序) VALUES ('客户','地址',3),('客户','邮编',4),('客户','传真',5),('客户','网址',6),('客户','银行',7),('客户','账号',8),('客户','税号',9);" &
+                      "ALTER TABLE [资料表_客户] ADD COLUMN 地址 TEXT;ALTER TABLE [资料表_客户] ADD COLUMN 邮编 TEXT;ALTER TABLE [资料表_客户] ADD COLUMN 传真 TEXT;ALTER TABLE [资料表_客户] ADD COLUMN 网址 TEXT;" &
+                      "ALTER TABLE [资料表_客户] ADD COLUMN 银行 TEXT;ALTER TABLE [资料表_客户] ADD COLUMN 账号 TEXT;ALTER TABLE [资料表_客户] ADD COLUMN 税号 TEXT;" &
+                      "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i<80) INSERT INTO [资料表_客户](名称,地址) SELECT '客户' || i, '地址' || i FROM n")
+        Command("页面设置", "OK")
+        Assert.Equal("PDF", Db("SELECT 打印机 FROM 页面设置 WHERE 所属窗体='" & fm.Text & "'"))
+        Db("UPDATE 页面设置 SET 横向=-1")
+        Command("页面设置", "OK")
+        Assert.Equal(1L, Db("SELECT COUNT(*) FROM 页面设置 WHERE 横向=-1"))
+        Dim pdf As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim started As Date = Date.Now.AddSeconds(-1)
+        Dim pages As String = ""
+        Command("预览", New Action(Of Form)(Sub(f)
+                                              pages = CType(f, 得实票据通.Frm打印预览).PageCount.Text
+                                              CType(f, 得实票据通.Frm打印预览).BtnOK.PerformClick()
+                                          End Sub), "OK")
+        Assert.Equal("22", pages)
+        ' The CUPS-PDF printer of .ci/run writes each job into ~/PDF.
+        Dim printed As Func(Of Boolean) = Function() Directory.Exists(pdf) AndAlso Directory.GetFiles(pdf).Any(Function(f) File.GetLastWriteTime(f) >= started)
+        For i As Integer = 1 To 100
+            If printed() Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.True(printed())
     End Sub
 End Class

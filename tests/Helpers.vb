@@ -82,7 +82,9 @@ Friend Module Program
                                      While Not done
                                          Thread.Sleep(100)
                                          Try
-                                             main.BeginInvoke(New Action(Sub() AnswerOne(handled, queue)))
+                                             main.BeginInvoke(New Action(Sub()
+                                                                            If Not done Then AnswerOne(handled, queue)
+                                                                        End Sub))
                                          Catch
                                          End Try
                                      End While
