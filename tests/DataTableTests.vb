@@ -128,7 +128,7 @@ Public Class DataTableTests
         Command("页面设置", "OK")
         Assert.Equal(1L, Db("SELECT COUNT(*) FROM 页面设置 WHERE 横向=-1"))
         Dim pdf As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
-        Dim started As Date = Date.Now.AddSeconds(-1)
+        Dim started As Date = Date.Now
         Dim pages As String = ""
         Command("预览", New Action(Of Form)(Sub(f)
                                               pages = CType(f, 得实票据通.Frm打印预览).PageCount.Text
@@ -137,6 +137,13 @@ Public Class DataTableTests
         Assert.Equal("22", pages)
         ' The CUPS-PDF printer of .ci/run writes each job into ~/PDF.
         Dim printed As Func(Of Boolean) = Function() Directory.Exists(pdf) AndAlso Directory.GetFiles(pdf).Any(Function(f) File.GetLastWriteTime(f) >= started)
+        For i As Integer = 1 To 100
+            If printed() Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.True(printed())
+        started = Date.Now
+        Command("打印", "OK")
         For i As Integer = 1 To 100
             If printed() Then Exit For
             Threading.Thread.Sleep(200)
