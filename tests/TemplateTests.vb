@@ -72,6 +72,17 @@ Public Class TemplateTests
     End Sub
 
     <Fact>
+    Public Sub ExportOfATemplateWithAnAccountLeavesOutTheAccountColumns()
+        StartAndLogin("INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','收据');INSERT INTO 票据账户(票据模板名称) VALUES ('收据');" &
+                      "CREATE TABLE [票据查询_收据] (ID INTEGER PRIMARY KEY AUTOINCREMENT, 金额 DOUBLE, 票据号码 TEXT, 领用 BIT, 报销 BIT, 核销 BIT, 作废 BIT, 领用人 TEXT, 领用日期 DATETIME, 报销人 TEXT, 报销日期 DATETIME)")
+        Dim file As String = Path.Combine(Dir, "收据.TIS")
+        Forms.FrmMain.MyFlex.RowSel = 0
+        Link("导出模板", file, "OK")
+        Assert.Equal(2L, Sql(file, "SELECT COUNT(*) FROM pragma_table_info('票据查询')"))
+        Assert.Equal(1L, Sql(file, "SELECT COUNT(*) FROM pragma_table_info('票据查询') WHERE name='金额'"))
+    End Sub
+
+    <Fact>
     Public Sub RenameTemplateTakesItsTablesAndRefusesADuplicate()
         StartAndLogin(Setup & ";INSERT INTO 票据模板表(票据种类,票据模板名称) VALUES ('常用票据','收据')")
         Forms.FrmMain.MyFlex.RowSel = 0
