@@ -15,6 +15,16 @@ Public Class DataTableTests
         Answering(Sub() ClickItem(Forms.Frm资料表.C1MainMenu1.Items, text), answers)
     End Sub
 
+    ''' <summary>Whether the CUPS-PDF printer of .ci/run wrote a job into ~/PDF since then (waits up to 20 s).</summary>
+    Private Function PrintedSince(ByVal started As Date) As Boolean
+        Dim pdf As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        For i As Integer = 1 To 100
+            If Directory.Exists(pdf) AndAlso Directory.GetFiles(pdf).Any(Function(f) File.GetLastWriteTime(f) >= started) Then Return True
+            Threading.Thread.Sleep(200)
+        Next
+        Return False
+    End Function
+
     Private Function Shown(ByVal fm As 得实票据通.Frm资料表) As String
         Return String.Join(",", Enumerable.Range(1, fm.C1FlexGrid1.Rows.Count - 1).Select(Function(r) fm.C1FlexGrid1.GetDataDisplay(r, 1)))
     End Function
@@ -127,7 +137,6 @@ Public Class DataTableTests
         Db("UPDATE 页面设置 SET 横向=-1")
         Command("页面设置", "OK")
         Assert.Equal(1L, Db("SELECT COUNT(*) FROM 页面设置 WHERE 横向=-1"))
-        Dim pdf As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
         Dim started As Date = Date.Now
         Dim pages As String = ""
         Command("预览", New Action(Of Form)(Sub(f)
@@ -135,19 +144,9 @@ Public Class DataTableTests
                                               CType(f, 得实票据通.Frm打印预览).BtnOK.PerformClick()
                                           End Sub), "OK")
         Assert.Equal("22", pages)
-        ' The CUPS-PDF printer of .ci/run writes each job into ~/PDF.
-        Dim printed As Func(Of Boolean) = Function() Directory.Exists(pdf) AndAlso Directory.GetFiles(pdf).Any(Function(f) File.GetLastWriteTime(f) >= started)
-        For i As Integer = 1 To 100
-            If printed() Then Exit For
-            Threading.Thread.Sleep(200)
-        Next
-        Assert.True(printed())
+        Assert.True(PrintedSince(started))
         started = Date.Now
         Command("打印", "OK")
-        For i As Integer = 1 To 100
-            If printed() Then Exit For
-            Threading.Thread.Sleep(200)
-        Next
-        Assert.True(printed())
+        Assert.True(PrintedSince(started))
     End Sub
 End Class
