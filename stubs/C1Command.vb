@@ -210,16 +210,24 @@ Namespace Global.C1.Win.C1Command
         Public Property VisualStyle As VisualStyle
         Public Property VisualStyleBase As VisualStyle
 
+        Private stripOnly As Boolean
+
         ''' <summary>Only the tab strip shows; the pages' content is the control beside it.</summary>
         Public Shadows Property Dock As DockStyle
             Get
                 Return MyBase.Dock
             End Get
             Set(ByVal value As DockStyle)
-                MyBase.Dock = If(value = DockStyle.Fill, If(Alignment = TabAlignment.Bottom, DockStyle.Bottom, DockStyle.Top), value)
+                stripOnly = value = DockStyle.Fill
+                MyBase.Dock = If(stripOnly, If(Alignment = TabAlignment.Bottom, DockStyle.Bottom, DockStyle.Top), value)
                 Height = 28
             End Set
         End Property
+
+        ''' <summary>Docked in place of Fill, it stays a strip whatever Size the designer sets afterwards.</summary>
+        Protected Overrides Sub SetBoundsCore(ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, ByVal specified As BoundsSpecified)
+            MyBase.SetBoundsCore(x, y, width, If(stripOnly, 28, height), specified)
+        End Sub
 
         ''' <summary>The designer sets an index before any page exists; it is kept only where a page is.</summary>
         Public Shadows Property SelectedIndex As Integer

@@ -145,7 +145,7 @@ Namespace Global.C1.Win.C1FlexGrid
         Private ReadOnly Grid As C1FlexGrid
         Private mCount As Integer = 1
         Private mFixed As Integer = 1
-        Public Property MinSize As Integer
+        Private mMinSize As Integer
         Public Property MaxSize As Integer
 
         Friend Sub New(ByVal grid As C1FlexGrid)
@@ -179,6 +179,17 @@ Namespace Global.C1.Win.C1FlexGrid
             End Get
             Set(ByVal value As Integer)
                 Grid.RowTemplate.Height = value
+            End Set
+        End Property
+
+        ''' <summary>No row is shown lower than this.</summary>
+        Public Property MinSize As Integer
+            Get
+                Return mMinSize
+            End Get
+            Set(ByVal value As Integer)
+                mMinSize = value
+                Grid.RowTemplate.MinimumHeight = Math.Max(value, 2)
             End Set
         End Property
     End Class

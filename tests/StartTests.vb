@@ -8,6 +8,9 @@ Public Class StartTests
         Assert.Equal("示例单位", Forms.FrmMdi.单位名称.Text)
         Assert.Equal(0, Forms.FrmMain.C1DockingTab1.FindPage("常用票据"))
         Assert.Equal("支票", Forms.FrmMain.MyFlex.Item(0, 0))
+        Dim list As Control = Forms.FrmMain.MyFlex
+        Assert.False(list.Bounds.IntersectsWith(Forms.FrmMain.C1DockingTab1.Bounds))
+        Assert.True(list.Height > Forms.FrmMain.TabPanel.Height / 2)
     End Sub
 
     <Fact>
