@@ -216,9 +216,22 @@ Partial Public Class Frm资料表
                         Dv.RowFilter = If(IsDBNull(Value), "[" & Name & "] IS NULL", "CONVERT([" & Name & "], 'System.String') = '" & Convert.ToString(Value).Replace("'", "''") & "'")
                     End If
                 Case "列属性"
-                    Dim Column As Integer = C1FlexGrid1.ColSel
-                    C1FlexGrid1.Cols(Column).Visible = Not C1FlexGrid1.Cols(Column).Visible
-                    Run("UPDATE 资料总表 SET 显示=? WHERE 表名=? AND 列名=?", If(C1FlexGrid1.Cols(Column).Visible, "1", "0"), 表名, 列名)
+                    ' Every column but ID, checked where it shows; OK writes 显示 of each.
+                    Dim Fm As New Form With {.Text = "列属性", .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent, .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False}
+                    Dim List As New CheckedListBox With {.Dock = DockStyle.Fill, .CheckOnClick = True}
+                    Dim BtnOK As New Button With {.Text = "确定", .DialogResult = DialogResult.OK, .Dock = DockStyle.Bottom}
+                    Dim BtnCancel As New Button With {.Text = "取消", .DialogResult = DialogResult.Cancel, .Dock = DockStyle.Bottom}
+                    For Each Column As DataColumn In Data.Columns
+                        If Column.ColumnName <> "ID" Then List.Items.Add(Column.ColumnName, C1FlexGrid1.Cols(Column.Ordinal).Visible)
+                    Next
+                    Fm.Controls.AddRange(New Control() {List, BtnOK, BtnCancel})
+                    Fm.AcceptButton = BtnOK
+                    Fm.CancelButton = BtnCancel
+                    If Fm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                    For i As Integer = 0 To List.Items.Count - 1
+                        Run("UPDATE 资料总表 SET 显示=? WHERE 表名=? AND 列名=?", If(List.GetItemChecked(i), "1", "0"), 表名, List.Items(i))
+                    Next
+                    LoadTable()
                 Case "查找和替换"
                     Dim Text As String = InputBox("查找内容：", "查找")
                     If Text = "" Then Exit Sub
