@@ -203,11 +203,13 @@ Partial Public Class FrmMain
                                                 Cmd = New OleDbCommand("ALTER TABLE " & JetName("票据查询_" & Myreader("票据模板名称").ToString) & " ADD COLUMN " & JetName(DrTR("控件名称").ToString.TrimEnd(".")) & " TEXT(255)", NewCon)
                                         End Select
                                         Cmd.ExecuteNonQuery()
+                                    Else
+                                        Continue Do
                                     End If
                                     strName &= JetName(DrTR("控件名称").ToString.TrimEnd(".")) & ","
-                                    ' j restarts for every column, so the row count used below is
-                                    ' the value count of the last column read. If that column is
-                                    ' empty, no rows are inserted.
+                                    ' j restarts for every column (a line or rectangle, which has no
+                                    ' column, is skipped above), so the row count used below is the
+                                    ' value count of the last column read.
                                     j = 0
                                     If System.Text.Encoding.Unicode.GetString(DrTR("查询表数据")) <> "" Then
                                         Dim arrayValues() As String = System.Text.Encoding.Unicode.GetString(DrTR("查询表数据")).Split(vbTab)
@@ -233,11 +235,14 @@ Partial Public Class FrmMain
                                 Next
                                 ' This second pass reads the same detail rows ordered by 套打表位置 and
                                 ' builds the batch-print rows the same way.
-                                CmdTR = New OleDbCommand("SELECT 套打表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 套打表位置 ASC", ConYZD)
+                                CmdTR = New OleDbCommand("SELECT 控件名称,M控件类型,套打表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 套打表位置 ASC", ConYZD)
                                 DrTR = CmdTR.ExecuteReader
                                 Dim strValueD(20000) As String '数据集合
                                 Dim iData As Short = 0
+                                Dim strNameD As String = "" '套打表字段集合
                                 Do While DrTR.Read
+                                    If DrTR("M控件类型") = "直线" Or DrTR("M控件类型") = "矩形" Then Continue Do
+                                    strNameD &= JetName(DrTR("控件名称").ToString.TrimEnd(".")) & ","
                                     iData = 0
                                     If System.Text.Encoding.Unicode.GetString(DrTR("套打表数据")) <> "" Then
                                         Dim arrayValues() As String = System.Text.Encoding.Unicode.GetString(DrTR("套打表数据")).Split(vbTab)
@@ -264,9 +269,9 @@ Partial Public Class FrmMain
                                 End If
                                 '相同，故新建表、读原账套、插入
                                 For iIndex As Short = 0 To iData - 1
-                                    ' Uses the query table's column list, so the batch values must
-                                    ' follow the same column set.
-                                    Cmd = New OleDbCommand("INSERT INTO " & JetName("批量套打_" & Myreader("票据模板名称").ToString) & "(" + strName.TrimEnd(",") + ") VALUES (" + strValueD(iIndex).TrimEnd(",").Replace("'True'", "-1").Replace("'False'", "0") + ")", NewCon)
+                                    ' Names the columns in 套打表位置 order, the order their values
+                                    ' were read in.
+                                    Cmd = New OleDbCommand("INSERT INTO " & JetName("批量套打_" & Myreader("票据模板名称").ToString) & "(" + strNameD.TrimEnd(",") + ") VALUES (" + strValueD(iIndex).TrimEnd(",").Replace("'True'", "-1").Replace("'False'", "0") + ")", NewCon)
                                     Cmd.ExecuteNonQuery()
                                 Next
                                 '并将予查询表内容读入

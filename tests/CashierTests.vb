@@ -1,6 +1,6 @@
 Public Class CashierTests
     ''' <summary>Opens 出纳结账 from its panel, chooses 结账 or 反结账 and starts; messages are answered OK.</summary>
-    Private Sub ClickStart(ByVal reopen As Boolean)
+    Friend Shared Sub ClickStart(ByVal reopen As Boolean)
         Answering(Sub()
                       Forms.FrmMain.MySelItem.RowSel = 2
                       Assert.Equal(0, Forms.FrmMain.BackPanel.Controls.GetChildIndex(Forms.FrmMain.Panel3))

@@ -18,13 +18,14 @@ Public Class UpgradeTests
             " p字符间隔 DOUBLE, p字体 TEXT, p自动换行 BIT, p缩小字体填充 BIT, 关联表名称 TEXT, 关联表字段 TEXT, TAB TEXT, 默认分组 TEXT, 分组 TEXT, 查询表列宽 TEXT, 查询表位置 INTEGER," &
             " 查询表数据 OLEObject, 套打表数据 OLEObject, 套打表位置 INTEGER);" &
             "INSERT INTO 模板明细表(票据模板名称,控件名称,M控件类型,MT1,MT3,查询表位置,查询表数据,套打表位置,套打表数据) VALUES " &
-            "('支票','金额.','金额明细','数字','5',1," & Utf16("12.5" & vbTab & " ") & ",1," & Utf16("7") & ")," &
+            "('支票','直线1','直线',NULL,NULL,-1," & Utf16("") & ",3," & Utf16("") & ")," &
+            "('支票','金额.','金额明细','数字','5',1," & Utf16("12.5" & vbTab & " ") & ",2," & Utf16("7") & ")," &
             "('支票','照片','图片',NULL,NULL,0," & Utf16(" " & vbTab & " ") & ",0," & Utf16(" ") & ")," &
-            "('支票','日期','日期','2007年1月1日',NULL,2," & Utf16("2009-03-15" & vbTab & "2009-03-16") & ",2," & Utf16("2009-03-17") & ");" &
+            "('支票','日期','日期','2007年1月1日',NULL,2," & Utf16("2009-03-15" & vbTab & "2009-03-16") & ",1," & Utf16("2009-03-17") & ");" &
             "CREATE TABLE 打印方案表 (打印机名称 TEXT, 顶边距 DOUBLE, 左边距 DOUBLE, 横向 BIT);" &
             "CREATE TABLE 系统登录表 (用户名称 TEXT, 用户密码 TEXT);INSERT INTO 系统登录表 VALUES ('系统管理员','1');" &
             "CREATE TABLE 账套信息表 (单位名称 TEXT, 启用期间 TEXT, 当前期间 TEXT, 备份路径 TEXT, 最后备份日期 DATETIME, 备份周期 INTEGER);" &
-            "INSERT INTO 账套信息表 VALUES ('旧单位','2009年01月','2009年03月','',NULL,0);" &
+            "INSERT INTO 账套信息表 VALUES ('旧单位','2009年01月','2009年02月','',NULL,0);" &
             "CREATE TABLE 账户管理 (ID INTEGER, 账户类别 TEXT, 账户名称 TEXT, 开户银行 TEXT, 银行账号 TEXT, 币种 TEXT, 日记账期初余额 DOUBLE, 对账单期初余额 DOUBLE, 状态 BIT);" &
             "INSERT INTO 账户管理 VALUES (3,'银行','工行','工商银行','001','人民币',100,90,-1);" &
             "CREATE TABLE 出纳账簿 (所属窗体 TEXT, 账户名称 TEXT, 日期 DATETIME, 结算方式 TEXT, 结算号 TEXT, 摘要 TEXT, 借方金额 DOUBLE, 贷方金额 DOUBLE);" &
@@ -53,7 +54,7 @@ Public Class UpgradeTests
         Assert.Equal("2010年1月1日", Sql(upgraded, "SELECT MT1 FROM 模板明细表 WHERE 控件名称='日期'"))
         Assert.Equal("百", Sql(upgraded, "SELECT MT3 FROM 模板明细表 WHERE 控件名称='金额.'"))
         Assert.Equal(2L, Sql(upgraded, "SELECT COUNT(*) FROM [票据查询_支票] WHERE 日期 IS NOT NULL"))
-        Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM [批量套打_支票] WHERE 照片 IS NULL AND 金额=7"))
+        Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM [批量套打_支票] WHERE 照片 IS NULL AND 金额=7 AND 日期 LIKE '2009-03-17%'"))
         Assert.Equal("缩放", Sql(upgraded, "SELECT MT2 FROM 模板明细表 WHERE 控件名称='照片'"))
         Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM 出纳凭证 WHERE 账户代码=3 AND 借方金额=50"))
         Assert.Equal(100.0, Sql(upgraded, "SELECT 日记账调整后余额 FROM 账户管理"))
@@ -63,8 +64,10 @@ Public Class UpgradeTests
         Forms.FrmLogin.TextBox1.Text = "1"
         Answering(Sub() Forms.FrmLogin.BtnOK.PerformClick())
         Assert.Equal("旧单位", Forms.FrmMdi.单位名称.Text)
-        Assert.Equal("2009年03月", Forms.FrmMdi.当前期间.Text)
+        Assert.Equal("2009年02月", Forms.FrmMdi.当前期间.Text)
         Assert.Equal(0, Forms.FrmMain.C1DockingTab1.FindPage("发票"))
         Assert.Equal("支票", Forms.FrmMain.MyFlex.Item(0, 0))
+        CashierTests.ClickStart(False)
+        Assert.Equal("2009年03月", Sql(upgraded, "SELECT 当前期间 FROM 账套设置"))
     End Sub
 End Class
