@@ -145,7 +145,6 @@ Namespace Global.C1.Win.C1FlexGrid
         Private ReadOnly Grid As C1FlexGrid
         Private mCount As Integer = 1
         Private mFixed As Integer = 1
-        Private mMinSize As Integer
         Public Property MaxSize As Integer
 
         Friend Sub New(ByVal grid As C1FlexGrid)
@@ -185,10 +184,9 @@ Namespace Global.C1.Win.C1FlexGrid
         ''' <summary>No row is shown lower than this.</summary>
         Public Property MinSize As Integer
             Get
-                Return mMinSize
+                Return Grid.RowTemplate.MinimumHeight
             End Get
             Set(ByVal value As Integer)
-                mMinSize = value
                 Grid.RowTemplate.MinimumHeight = Math.Max(value, 2)
             End Set
         End Property
