@@ -43,8 +43,9 @@ Partial Public Class Frm资料表
                         If Me.C1FlexGrid1.Cols(J).WidthDisplay > 0 Then
                             ' Dividing screen pixels by 0.96 gives the printer's hundredths of an
                             ' inch. A 96-pixel column prints 100 units wide, one inch. Columns of
-                            ' zero width are hidden and are skipped.
-                            If CellWidth + Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96 <= e.MarginBounds.Width Then
+                            ' zero width are hidden and are skipped. A column wider than the page
+                            ' takes a page of its own.
+                            If CellWidth = 0 Or CellWidth + Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96 <= e.MarginBounds.Width Then
                                 CellWidth += Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96
                             Else
                                 ' The next page starts at the first column that did not fit, on
@@ -54,7 +55,7 @@ Partial Public Class Frm资料表
                             End If
                         End If
                         '下面一行放在If语句的上面，整个表格只打印一行
-                        If J = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + RowEnd < Me.C1FlexGrid1.Rows.Count - 1 Then
+                        If J = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + RowEnd < Me.C1FlexGrid1.Rows.Count Then
                             ColBegin = 0
                             ' The minus 1 allows for header row 0, which is drawn on every page.
                             ' Data rows RowBegin+1 to RowBegin+RowEnd-1 were laid out, so the next
@@ -84,7 +85,8 @@ Partial Public Class Frm资料表
 
             For J As Integer = ColBegin To Me.C1FlexGrid1.Cols.Count - 1
                 If Me.C1FlexGrid1.Cols(J).WidthDisplay > 0 Then
-                    If CellWidth + (Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96) <= e.MarginBounds.Width Then
+                    ' A column wider than the page is drawn alone on its page, past the margin.
+                    If CellWidth = 0 Or CellWidth + (Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96) <= e.MarginBounds.Width Then
                         ' The header always comes from grid row 0, so it repeats on every page
                         ' whatever RowBegin is.
                         Dim text As String = Me.C1FlexGrid1.GetDataDisplay(0, J)
@@ -93,7 +95,7 @@ Partial Public Class Frm资料表
                         e.Graphics.DrawRectangle(LinePen, New System.Drawing.Rectangle(CellWidth + e.PageSettings.Margins.Left + 2, e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96, Me.C1FlexGrid1.Rows.DefaultSize))
                         Dim CellRect As Rectangle
                         ' Row 0 is the header, so data rows start at 1. Cells whose alignment is
-                        ' not one of the three cases below get only their border.
+                        ' not one of the four cases below get only their border.
                         For I As Int32 = 1 To RowEnd - 1
                             '填充Rectangle
                             CellRect = New Rectangle(CellWidth + e.PageSettings.Margins.Left + 2, I * Me.C1FlexGrid1.Rows.DefaultSize + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96, Me.C1FlexGrid1.Rows.DefaultSize)
@@ -102,15 +104,18 @@ Partial Public Class Frm资料表
                             Select Case Cstyle.TextAlign
                                 Case TextAlignEnum.LeftCenter
                                     '填充文本
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), New System.Drawing.Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, CellRect, LeftAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), textFont, Brushes.Black, CellRect, LeftAlign)
+                                Case TextAlignEnum.GeneralCenter
+                                    ' The grid's default: numbers to the right, other values to the left.
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), textFont, Brushes.Black, CellRect, If(TypeOf Me.C1FlexGrid1.Item(I + RowBegin, J) Is String OrElse Not IsNumeric(Me.C1FlexGrid1.Item(I + RowBegin, J)), LeftAlign, RightAlign))
                                 Case TextAlignEnum.RightCenter
                                     '填充文本
-                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), New System.Drawing.Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, CellRect, RightAlign)
+                                    e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), textFont, Brushes.Black, CellRect, RightAlign)
                                 Case TextAlignEnum.CenterCenter
                                     ' True prints as a tick and False prints nothing.
                                     If Me.C1FlexGrid1.Cols(J).DataType Is GetType(System.Boolean) And Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J) = "True" Then
                                         '填充文本
-                                        e.Graphics.DrawString("√", New System.Drawing.Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, CellRect, CenterAlign)
+                                        e.Graphics.DrawString("√", textFont, Brushes.Black, CellRect, CenterAlign)
                                     ElseIf Me.C1FlexGrid1.Cols(J).DataType.ToString = "System.Byte[]" Then
                                         ' The DataView index is the grid row minus 1, because grid
                                         ' row 0 is the header. Grid column J is read as column J
@@ -118,30 +123,36 @@ Partial Public Class Frm资料表
                                         If Not IsDBNull(Dv.Item(I + RowBegin - 1)(J)) Then
                                             Dim ImgB() As Byte
                                             ImgB = Dv.Item(I + RowBegin - 1)(J)
-                                            Dim orgImg As Image = Image.FromStream(New IO.MemoryStream(ImgB))
+                                            Dim ImgStream As New IO.MemoryStream(ImgB)
+                                            Dim orgImg As Image = Image.FromStream(ImgStream)
                                             ' An image flatter than the cell is fitted to the
                                             ' column width and centred vertically. Otherwise it is
                                             ' fitted to the row height and centred across. A
                                             ' 200x100 image in a 20-high row is drawn 40 wide.
-                                            If orgImg.Height / orgImg.Width < Me.C1FlexGrid1.Rows.DefaultSize / Me.C1FlexGrid1.Cols(J).Width Then
+                                            If orgImg.Height / orgImg.Width < Me.C1FlexGrid1.Rows.DefaultSize / Me.C1FlexGrid1.Cols(J).WidthDisplay Then
                                                 Dim thumbImg As Image = orgImg.GetThumbnailImage(Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96, Me.C1FlexGrid1.Cols(J).WidthDisplay * orgImg.Height / orgImg.Width / 0.96, Nothing, IntPtr.Zero)
                                                 Dim DrawRect As New Rectangle(CellWidth + e.PageSettings.Margins.Left + 2, I * Me.C1FlexGrid1.Rows.DefaultSize + e.PageSettings.Margins.Top + 70 + (Me.C1FlexGrid1.Rows.DefaultSize - Me.C1FlexGrid1.Cols(J).WidthDisplay * orgImg.Height / orgImg.Width / 0.96) / 2, Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96, Me.C1FlexGrid1.Cols(J).WidthDisplay * orgImg.Height / orgImg.Width / 0.96)
                                                 e.Graphics.DrawImage(thumbImg, DrawRect)
+                                                thumbImg.Dispose()
                                             Else
                                                 Dim thumbimg As Image = orgImg.GetThumbnailImage(Me.C1FlexGrid1.Rows.DefaultSize * orgImg.Width / orgImg.Height, Me.C1FlexGrid1.Rows.DefaultSize, Nothing, IntPtr.Zero)
                                                 Dim RectImg As New Rectangle(CellWidth + e.PageSettings.Margins.Left + 2 + (Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96 - (Me.C1FlexGrid1.Rows.DefaultSize * orgImg.Width / orgImg.Height)) / 2, I * Me.C1FlexGrid1.Rows.DefaultSize + e.PageSettings.Margins.Top + 70, Me.C1FlexGrid1.Rows.DefaultSize * orgImg.Width / orgImg.Height, Me.C1FlexGrid1.Rows.DefaultSize)
                                                 e.Graphics.DrawImage(thumbimg, RectImg)
+                                                thumbimg.Dispose()
                                             End If
+                                            orgImg.Dispose()
+                                            ImgStream.Dispose()
                                         End If
                                     ElseIf Me.C1FlexGrid1.Cols(J).DataType Is GetType(System.Boolean) And Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J) = "False" Then
                                     Else
-                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), New System.Drawing.Font("宋体", 9, System.Drawing.FontStyle.Regular), Brushes.Black, CellRect, CenterAlign)
+                                        e.Graphics.DrawString(Me.C1FlexGrid1.GetDataDisplay(I + RowBegin, J), textFont, Brushes.Black, CellRect, CenterAlign)
                                     End If
 
                             End Select
                             e.Graphics.DrawRectangle(LinePen, CellRect)
 
                         Next
+                        textFont.Dispose()
                         CellWidth += Me.C1FlexGrid1.Cols(J).WidthDisplay / 0.96
                     Else
                         ColBegin = J
@@ -150,7 +161,7 @@ Partial Public Class Frm资料表
                     End If
                 End If
                 '下面一行放在If语句的上面，整个表格只打印一行
-                If J = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + RowEnd < Me.C1FlexGrid1.Rows.Count - 1 Then
+                If J = Me.C1FlexGrid1.Cols.Count - 1 And RowBegin + RowEnd < Me.C1FlexGrid1.Rows.Count Then
                     ColBegin = 0
                     RowBegin = RowBegin + RowEnd - 1
                     NewPage = True

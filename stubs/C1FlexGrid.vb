@@ -38,6 +38,7 @@ Namespace Global.C1.Win.C1FlexGrid
         Office2007Blue
     End Enum
     Public Enum TextAlignEnum
+        GeneralCenter
         LeftCenter
         CenterCenter
         RightCenter
@@ -294,15 +295,14 @@ Namespace Global.C1.Win.C1FlexGrid
             Return Convert.ToString(value)
         End Function
 
+        ''' <summary>Headers, check boxes and pictures are centred; other cells keep the grid's default general alignment.</summary>
         Public Function GetCellStyleDisplay(ByVal row As Integer, ByVal col As Integer) As CellStyle
             Dim style As New CellStyle
             Dim t As Type = Cols(col).DataType
             If row < Rows.Fixed OrElse t Is GetType(Boolean) OrElse t Is GetType(Byte()) Then
                 style.TextAlign = TextAlignEnum.CenterCenter
-            ElseIf t IsNot Nothing AndAlso t IsNot GetType(String) AndAlso (t.IsPrimitive OrElse t Is GetType(Decimal) OrElse t Is GetType(Date)) Then
-                style.TextAlign = TextAlignEnum.RightCenter
             Else
-                style.TextAlign = TextAlignEnum.LeftCenter
+                style.TextAlign = TextAlignEnum.GeneralCenter
             End If
             Return style
         End Function

@@ -133,6 +133,36 @@ Public Class DataTableTests
         Assert.Equal(3, fm.C1FlexGrid1.Cols.Frozen)
     End Sub
 
+    ''' <summary>Prints through 打印 into page images instead of the printer, stopping after page toPage.</summary>
+    Private Function PrintedPages(ByVal fm As 得实票据通.Frm资料表, ByVal toPage As Integer) As Drawing.Image()
+        Dim controller As New Drawing.Printing.PreviewPrintController
+        Command("打印", New Action(Of Form)(Sub(f)
+                                              Dim pd = CType(fm.GetType().GetField("Pd", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(fm), Drawing.Printing.PrintDocument)
+                                              pd.PrintController = controller
+                                              AddHandler pd.BeginPrint, Sub()
+                                                                            pd.PrinterSettings.PrintRange = Drawing.Printing.PrintRange.SomePages
+                                                                            pd.PrinterSettings.ToPage = toPage
+                                                                        End Sub
+                                              CType(f.AcceptButton, Button).PerformClick()
+                                          End Sub))
+        Return controller.GetPreviewPageInfo().Select(Function(p) p.Image).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PagesHoldTheLastRowAWideColumnAndPlainText()
+        ' 100 mm high with 10 mm margins: 8 data rows a page.
+        Dim fm = Open(";WITH RECURSIVE n(i) AS (SELECT 4 UNION ALL SELECT i+1 FROM n WHERE i<9) INSERT INTO [资料表_客户](名称,电话) SELECT 'WWWW', i FROM n")
+        Db("INSERT INTO 页面设置(所属窗体,横向,打印机,上,下,左,右,页宽,页高,纸张) VALUES ('" & fm.Text & "',0,'PDF',10,10,10,10,210,100,'小票')")
+        Dim pages = PrintedPages(fm, 10)
+        Assert.Equal(2, pages.Length)
+        ' Text in its general alignment: the first data cell (甲, 41 to 145 across and 129 to 149 down in hundredths of an inch) is inked inside its border.
+        Dim page As Drawing.Bitmap = pages(0)
+        Assert.True(Enumerable.Range(45, 95).Any(Function(x) Enumerable.Range(132, 14).Any(Function(y) page.GetPixel(x, y).GetBrightness() < 0.5)))
+        ' A column wider than the page gets pages of its own.
+        fm.C1FlexGrid1.Cols(1).Width = 800
+        Assert.Equal(4, PrintedPages(fm, 10).Length)
+    End Sub
+
     <Fact>
     Public Sub PageSetupIsKeptAndAWideLongTablePrintsOnSeveralPages()
         Dim fm = Open(";INSERT INTO 资料总表(表名,列名,排序) VALUES ('客户','地址',3),('客户','邮编',4),('客户','传真',5),('客户','网址',6),('客户','银行',7),('客户','账号',8),('客户','税号',9);" &
