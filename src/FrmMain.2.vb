@@ -16,7 +16,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Jet bracketed identifiers cannot contain brackets, so a name holding "[" or "]" is rejected
     ''' here. The ArgumentException reaches the outer Catch, which shows the name and stops the
-    ''' upgrade at that step.
+    ''' upgrade or the rename at that step.
     ''' </summary>
     Private Shared Function JetName(ByVal name As String) As String
         If name.IndexOfAny(New Char() {"["c, "]"c}) >= 0 Then
@@ -52,8 +52,9 @@ Partial Public Class FrmMain
                         Dim AccFile As String = Path.GetDirectoryName(AIBFD.FileName) & "\" & MyZip.Entries(0).FileName
                         ' Handles a backup stored in a drive root.
                         ' Path.GetDirectoryName("C:\a.AIB") gives "C:\", and appending "\" gives
-                        ' "C:\\x", which this turns into "C:\x".
-                        AccFile = AccFile.Replace("\\", "\")
+                        ' "C:\\x", which this turns into "C:\x". The first character is left out, so
+                        ' a network path "\\server\share\x" keeps its leading "\\".
+                        AccFile = AccFile.Substring(0, 1) & AccFile.Substring(1).Replace("\\", "\")
                         Dim sfd As New SaveFileDialog
                         sfd.Title = "升级账套另存为..."
                         sfd.Filter = "账套文件(*.PIS)|*.PIS"
@@ -178,6 +179,8 @@ Partial Public Class FrmMain
                                 ' for 20001 rows.
                                 Dim strValue(20000) As String '数据集合
                                 Dim j As Short = 0
+                                Dim iRows As Short = 0 '已有行数
+                                Dim iCol As Short = 0 '已读字段数
                                 Do While DrTR.Read
                                     If DrTR("M控件类型") <> "直线" And DrTR("M控件类型") <> "矩形" Then
                                         Select Case DrTR("M控件类型")
@@ -208,13 +211,15 @@ Partial Public Class FrmMain
                                     End If
                                     strName &= JetName(DrTR("控件名称").ToString.TrimEnd(".")) & ","
                                     ' j restarts for every column (a line or rectangle, which has no
-                                    ' column, is skipped above), so the row count used below is the
-                                    ' value count of the last column read.
+                                    ' column, is skipped above). A row first met here gets Null for
+                                    ' the columns before, and the rows this column lacks (all of
+                                    ' them when it is empty) get Null, so j ends at the row count.
                                     j = 0
                                     If System.Text.Encoding.Unicode.GetString(DrTR("查询表数据")) <> "" Then
                                         Dim arrayValues() As String = System.Text.Encoding.Unicode.GetString(DrTR("查询表数据")).Split(vbTab)
                                         For k As Integer = 0 To arrayValues.Length - 1
                                             Dim strCon As String = arrayValues(k)
+                                            If j >= iRows Then strValue(j) = String.Concat(Enumerable.Repeat("Null,", iCol))
                                             ' Blank or space-only values become Null, so DOUBLE
                                             ' and date columns accept them.
                                             If strCon.TrimEnd(" ") = "" Then
@@ -225,7 +230,14 @@ Partial Public Class FrmMain
                                             j += 1 '增词数据集合
                                         Next
                                     End If
+                                    Do While j < iRows
+                                        strValue(j) &= "Null,"
+                                        j += 1
+                                    Loop
+                                    iRows = j
+                                    iCol += 1
                                 Loop
+                                DrTR.Close()
                                 '插入数据
                                 For iIndex As Short = 0 To j - 1
                                     ' Quoted 'True' and 'False' become -1 and 0, Jet's boolean
@@ -239,6 +251,8 @@ Partial Public Class FrmMain
                                 DrTR = CmdTR.ExecuteReader
                                 Dim strValueD(20000) As String '数据集合
                                 Dim iData As Short = 0
+                                Dim iRowsD As Short = 0 '已有行数
+                                Dim iColD As Short = 0 '已读字段数
                                 Dim strNameD As String = "" '套打表字段集合
                                 Do While DrTR.Read
                                     If DrTR("M控件类型") = "直线" Or DrTR("M控件类型") = "矩形" Then Continue Do
@@ -248,6 +262,7 @@ Partial Public Class FrmMain
                                         Dim arrayValues() As String = System.Text.Encoding.Unicode.GetString(DrTR("套打表数据")).Split(vbTab)
                                         For k As Integer = 0 To arrayValues.Length - 1
                                             Dim strCon As String = arrayValues(k)
+                                            If iData >= iRowsD Then strValueD(iData) = String.Concat(Enumerable.Repeat("Null,", iColD))
                                             If strCon.TrimEnd(" ") = "" Then
                                                 strValueD(iData) &= "Null" & ","
                                             Else
@@ -256,9 +271,16 @@ Partial Public Class FrmMain
                                             iData += 1 '增词数据集合
                                         Next
                                     End If
+                                    Do While iData < iRowsD
+                                        strValueD(iData) &= "Null,"
+                                        iData += 1
+                                    Loop
+                                    iRowsD = iData
+                                    iColD += 1
                                 Loop
-                                ' The batch table is only created when the last column read had
-                                ' data. Otherwise the insert loop below runs zero times.
+                                DrTR.Close()
+                                ' The batch table is only created when there are batch rows.
+                                ' Otherwise the insert loop below runs zero times.
                                 If iData > 0 Then
                                     '创建批量套打表,
                                     Cmd = New OleDbCommand("SELECT * INTO " & JetName("批量套打_" & Myreader("票据模板名称").ToString) & " FROM " & JetName("票据查询_" & Myreader("票据模板名称").ToString) & " WHERE ID=0", NewCon)

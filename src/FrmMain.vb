@@ -269,7 +269,7 @@ Partial Public Class FrmMain
 
                                 Cmd = New OleDbCommand("SELECT 票据模板名称 FROM 票据模板表 WHERE 票据模板名称=?", FrmLogin.SystemCon)
                                 Cmd.Parameters.AddWithValue("@票据模板名称", Newname)
-                                If Cmd.ExecuteReader.HasRows Then
+                                If Not IsNothing(Cmd.ExecuteScalar) Then
                                     MsgBox("票据名称""" & Newname & """已存在,请重新重名！", MsgBoxStyle.Exclamation)
                                     Exit Sub
                                 End If
@@ -283,9 +283,9 @@ Partial Public Class FrmMain
                                     If Dt.Rows(i)("TABLE_NAME") = ("批量套打_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel)) Then
 
 
-                                        Cmd = New OleDbCommand("SELECT * INTO [批量套打_" + Newname + "] FROM [批量套打_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)
+                                        Cmd = New OleDbCommand("SELECT * INTO " & JetName("批量套打_" + Newname) & " FROM [批量套打_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
-                                        Cmd = New OleDbCommand("ALTER TABLE [批量套打_" & Newname & "] ADD PRIMARY KEY (ID)", FrmLogin.SystemCon)
+                                        Cmd = New OleDbCommand("ALTER TABLE " & JetName("批量套打_" & Newname) & " ADD PRIMARY KEY (ID)", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
 
                                         Cmd = New OleDbCommand("DROP TABLE  [批量套打_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)
@@ -294,9 +294,9 @@ Partial Public Class FrmMain
 
                                     If Dt.Rows(i)("TABLE_NAME") = ("票据查询_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel)) Then
 
-                                        Cmd = New OleDbCommand("SELECT * INTO [票据查询_" + Newname + "] FROM [票据查询_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)
+                                        Cmd = New OleDbCommand("SELECT * INTO " & JetName("票据查询_" + Newname) & " FROM [票据查询_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
-                                        Cmd = New OleDbCommand("ALTER TABLE [票据查询_" & Newname & "] ADD PRIMARY KEY (ID)", FrmLogin.SystemCon)
+                                        Cmd = New OleDbCommand("ALTER TABLE " & JetName("票据查询_" & Newname) & " ADD PRIMARY KEY (ID)", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
 
                                         Cmd = New OleDbCommand("DROP TABLE  [票据查询_" + MyFlex.Item(MyFlex.RowSel, MyFlex.ColSel) + "]", FrmLogin.SystemCon)

@@ -19,6 +19,7 @@ Public Class UpgradeTests
             " 查询表数据 OLEObject, 套打表数据 OLEObject, 套打表位置 INTEGER);" &
             "INSERT INTO 模板明细表(票据模板名称,控件名称,M控件类型,MT1,MT3,查询表位置,查询表数据,套打表位置,套打表数据) VALUES " &
             "('支票','直线1','直线',NULL,NULL,-1," & Utf16("") & ",3," & Utf16("") & ")," &
+            "('支票','备注','标签','文本',NULL,-2," & Utf16("") & ",4," & Utf16("") & ")," &
             "('支票','金额.','金额明细','数字','5',1," & Utf16("12.5" & vbTab & " ") & ",2," & Utf16("7") & ")," &
             "('支票','照片','图片',NULL,NULL,0," & Utf16(" " & vbTab & " ") & ",0," & Utf16(" ") & ")," &
             "('支票','日期','日期','2007年1月1日',NULL,2," & Utf16("2009-03-15" & vbTab & "2009-03-16") & ",1," & Utf16("2009-03-17") & ");" &
@@ -53,8 +54,8 @@ Public Class UpgradeTests
         Assert.Equal("ID,名称,电话", Sql(upgraded, "SELECT group_concat(列名) FROM (SELECT 列名 FROM 资料总表 WHERE 表名='客户' ORDER BY 排序)"))
         Assert.Equal("2010年1月1日", Sql(upgraded, "SELECT MT1 FROM 模板明细表 WHERE 控件名称='日期'"))
         Assert.Equal("百", Sql(upgraded, "SELECT MT3 FROM 模板明细表 WHERE 控件名称='金额.'"))
-        Assert.Equal(2L, Sql(upgraded, "SELECT COUNT(*) FROM [票据查询_支票] WHERE 日期 IS NOT NULL"))
-        Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM [批量套打_支票] WHERE 照片 IS NULL AND 金额=7 AND 日期 LIKE '2009-03-17%'"))
+        Assert.Equal(2L, Sql(upgraded, "SELECT COUNT(*) FROM [票据查询_支票] WHERE 日期 IS NOT NULL AND 备注 IS NULL"))
+        Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM [批量套打_支票] WHERE 照片 IS NULL AND 金额=7 AND 日期 LIKE '2009-03-17%' AND 备注 IS NULL"))
         Assert.Equal("缩放", Sql(upgraded, "SELECT MT2 FROM 模板明细表 WHERE 控件名称='照片'"))
         Assert.Equal(1L, Sql(upgraded, "SELECT COUNT(*) FROM 出纳凭证 WHERE 账户代码=3 AND 借方金额=50"))
         Assert.Equal(100.0, Sql(upgraded, "SELECT 日记账调整后余额 FROM 账户管理"))
