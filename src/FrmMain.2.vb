@@ -28,6 +28,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Dispatches on the clicked command's name. Any exception becomes a message box. The upgrade
     ''' steps run without a transaction, so rows written before a failure stay in the new file.
+    ''' A failure also closes the progress window.
     ''' </summary>
     Private Sub 文件_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles 打开账套.Click, 升级2008账套.Click, 退出.Click
         Try
@@ -334,6 +335,7 @@ Partial Public Class FrmMain
                     FrmMdi.Close()
             End Select
         Catch ex As Exception
+            Frm进度条.Close()
             MsgBox(ex.Message)
         End Try
     End Sub

@@ -289,8 +289,10 @@ Namespace Global.C1.Win.C1Command
     Friend Class TopicLinkLabel
         Inherits LinkLabel
         Public Sub New()
-            SetStyle(ControlStyles.Selectable, False)
             TabStop = False
+        End Sub
+        ' Mono's LinkLabel makes itself selectable again and selects itself when clicked.
+        Protected Overrides Sub [Select](ByVal directed As Boolean, ByVal forward As Boolean)
         End Sub
     End Class
 
