@@ -83,10 +83,10 @@ Partial Public Class FrmMain
                                 Dim Dt As DataTable
                                 Dt = FrmLogin.SystemCon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"})
                                 For i As Short = 0 To Dt.Rows.Count - 1
-                                    If True = (Dt.Rows(i)("TABLE_NAME") = "批量套打_" + Myreader("票据模板名称")) Then
+                                    If Dt.Rows(i)("TABLE_NAME") = "批量套打_" + Myreader("票据模板名称") Then
                                         Cmd = New OleDbCommand("DROP TABLE [批量套打_" + Myreader("票据模板名称") + "]", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
-                                    ElseIf True = (Dt.Rows(i)("TABLE_NAME") = "票据查询_" + Myreader("票据模板名称")) Then
+                                    ElseIf Dt.Rows(i)("TABLE_NAME") = "票据查询_" + Myreader("票据模板名称") Then
                                         Cmd = New OleDbCommand("DROP TABLE [票据查询_" + Myreader("票据模板名称") + "]", FrmLogin.SystemCon)
                                         Cmd.ExecuteNonQuery()
                                     End If
@@ -146,7 +146,7 @@ Partial Public Class FrmMain
                                 Dim Db As New DAO.DBEngineClass()
 
                                 Dim MyWorkspace As DAO.Workspace = Db.Workspaces(0)
-                                Dim MyDatabase As DAO.Database = Db.Workspaces(0).CreateDatabase(Fs.FileName, _
+                                MyWorkspace.CreateDatabase(Fs.FileName, _
                                 ";LANGID=0x0409;CP=1252;COUNTRY=0")
 
 
@@ -215,7 +215,7 @@ Partial Public Class FrmMain
                                         Else
                                             Re = True
                                         End If
-                                    Loop Until Not Re = False
+                                    Loop Until Re
                                     If Re = True Then
                                         Cmd = New OleDbCommand("INSERT INTO 票据模板表 SELECT ? AS 票据种类, ? AS 票据模板名称, 背景图片, 页宽, 页高, 顶边距, 左边距,正向, 冻结列,行高,模板公式 FROM 票据模板表 WHERE 票据模板名称=?", FrmLogin.SystemCon)
                                         Cmd.Parameters.AddWithValue("@票据种类", C1DockingTab1.SelectedTab.Text)
@@ -339,7 +339,7 @@ Partial Public Class FrmMain
                             Dim Db As New DAO.DBEngineClass()
 
                             Dim MyWorkspace As DAO.Workspace = Db.Workspaces(0)
-                            Dim MyDatabase As DAO.Database = Db.Workspaces(0).CreateDatabase("TEMP.TIS", _
+                            MyWorkspace.CreateDatabase("TEMP.TIS", _
                             ";LANGID=0x0409;CP=1252;COUNTRY=0")
 
 

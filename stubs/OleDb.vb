@@ -421,15 +421,11 @@ Namespace Global.DAO
     End Class
 
     Public Class Workspace
-        Public Function CreateDatabase(ByVal name As String, ByVal locale As String) As Database
+        Public Sub CreateDatabase(ByVal name As String, ByVal locale As String)
             SqliteConnection.CreateFile(System.Data.OleDb.Jet.PathOf(name))
-            Return New Database
-        End Function
+        End Sub
 
         Public Sub Close()
         End Sub
-    End Class
-
-    Public Class Database
     End Class
 End Namespace
