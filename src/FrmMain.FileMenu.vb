@@ -1,14 +1,11 @@
 Imports C1.C1Zip
 Imports System.IO
-Imports C1.Win.C1List
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 Imports System.Net.Dns
 Imports Microsoft.Win32
 Imports System.Text
-Imports C1.C1Excel
-Imports INIFILE.INIFILE
 
 Partial Public Class FrmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
@@ -71,16 +68,16 @@ Partial Public Class FrmMain
                             My.Computer.FileSystem.CopyFile(FrmLogin.SystemCon.DataSource, sfd.FileName, True) '使用新账套表结构
                             Dim NewCon As New OleDbConnection("jet oledb:database password='DATABASE_PASSWORD';data Source='" & sfd.FileName & "';Provider='Microsoft.Jet.OLEDB.4.0';")
                             NewCon.Open()
-                            Dim dt3 As DataTable = NewCon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"}) '读取表结构
-                            For i As Short = 0 To dt3.Rows.Count - 1
+                            Dim Dt As DataTable = NewCon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, New Object() {Nothing, Nothing, Nothing, "TABLE"}) '读取表结构
+                            For i As Short = 0 To Dt.Rows.Count - 1
                                 ' A length above 4 means at least 5 characters, which both
                                 ' Substring(0, 4) for "资料表_" and Substring(0, 5) for the other two
                                 ' prefixes need.
-                                If dt3.Rows(i)("TABLE_NAME").ToString.Length > 4 Then
+                                If Dt.Rows(i)("TABLE_NAME").ToString.Length > 4 Then
                                     ' Per-set tables inherited from the template are dropped. They
                                     ' are recreated below from the backup's own data.
-                                    If dt3.Rows(i)("TABLE_NAME").ToString.Substring(0, 4) = "资料表_" Or dt3.Rows(i)("TABLE_NAME").ToString.Substring(0, 5) = "批量套打_" Or dt3.Rows(i)("TABLE_NAME").ToString.Substring(0, 5) = "票据查询_" Then
-                                        Cmd = New OleDbCommand("DROP TABLE  [" & dt3.Rows(i)("TABLE_NAME").ToString & "]", NewCon)
+                                    If Dt.Rows(i)("TABLE_NAME").ToString.Substring(0, 4) = "资料表_" Or Dt.Rows(i)("TABLE_NAME").ToString.Substring(0, 5) = "批量套打_" Or Dt.Rows(i)("TABLE_NAME").ToString.Substring(0, 5) = "票据查询_" Then
+                                        Cmd = New OleDbCommand("DROP TABLE  [" & Dt.Rows(i)("TABLE_NAME").ToString & "]", NewCon)
                                         Cmd.ExecuteNonQuery()
                                     End If
                                 End If
@@ -97,11 +94,11 @@ Partial Public Class FrmMain
                                 Cmd.ExecuteNonQuery()
                             Next
                             '连接原有账套
-                            Dim ConYZD As New OleDbConnection("jet oledb:database password='DATABASE_PASSWORD';data Source='" & AccFile & "';Provider='Microsoft.Jet.OLEDB.4.0';")
-                            ConYZD.Open()
+                            Dim OldCon As New OleDbConnection("jet oledb:database password='DATABASE_PASSWORD';data Source='" & AccFile & "';Provider='Microsoft.Jet.OLEDB.4.0';")
+                            OldCon.Open()
                             Frm进度条.ProgressBar1.Value = 20
                             '升级新建表，并读取数据
-                            Cmd = New OleDbCommand("SELECT 表名,列名,列宽,数据 FROM 资料表", ConYZD)
+                            Cmd = New OleDbCommand("SELECT 表名,列名,列宽,数据 FROM 资料表", OldCon)
                             Myreader = Cmd.ExecuteReader
                             Do While Myreader.Read
                                 ' Every 资料表_ table gets an ID entry in 资料总表 with sort order 0. Its
@@ -163,7 +160,7 @@ Partial Public Class FrmMain
                             Cmd.ExecuteNonQuery()
                             Frm进度条.ProgressBar1.Value = 60
                             ' Templates are listed from the new file, which was just filled from
-                            ' the backup. Their details are read from the backup through ConYZD.
+                            ' the backup. Their details are read from the backup through OldCon.
                             Cmd = New OleDbCommand("SELECT 票据模板名称 FROM 票据模板表", NewCon)
                             Myreader = Cmd.ExecuteReader
                             Do While Myreader.Read
@@ -171,7 +168,7 @@ Partial Public Class FrmMain
                                 Cmd = New OleDbCommand("CREATE TABLE " & JetName("票据查询_" & Myreader("票据模板名称").ToString) & " (ID AUTOINCREMENT,PRIMARY KEY (ID))", NewCon)
                                 Cmd.ExecuteNonQuery()
                                 '重构票据查询表
-                                Dim CmdTR As OleDbCommand = New OleDbCommand("SELECT 控件名称,M控件类型,MT1,查询表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 查询表位置 ASC", ConYZD)
+                                Dim CmdTR As OleDbCommand = New OleDbCommand("SELECT 控件名称,M控件类型,MT1,查询表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 查询表位置 ASC", OldCon)
                                 Dim DrTR As OleDbDataReader = CmdTR.ExecuteReader
                                 Dim strName As String = "" '字段集合
                                 ' Data is stored per column, and value k of each column is
@@ -248,7 +245,7 @@ Partial Public Class FrmMain
                                 Next
                                 ' This second pass reads the same detail rows ordered by 套打表位置 and
                                 ' builds the batch-print rows the same way.
-                                CmdTR = New OleDbCommand("SELECT 控件名称,M控件类型,套打表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 套打表位置 ASC", ConYZD)
+                                CmdTR = New OleDbCommand("SELECT 控件名称,M控件类型,套打表数据 FROM 模板明细表 WHERE 票据模板名称='" + Myreader("票据模板名称").ToString.Replace("'", "''") + "' ORDER BY 套打表位置 ASC", OldCon)
                                 DrTR = CmdTR.ExecuteReader
                                 Dim strValueD(20000) As String '数据集合
                                 Dim iData As Short = 0
@@ -317,7 +314,7 @@ Partial Public Class FrmMain
                             ' example 2009-03-15 becomes "2009.03".
                             Cmd = New OleDbCommand("INSERT INTO 出纳凭证 SELECT A.所属窗体 AS 所属窗体, B.ID AS 账户代码, FORMAT(A.日期,'yyyy.MM') AS 会计期间,A.日期 AS 日期,A.结算方式 AS 结算方式,A.结算号 AS 结算号,A.摘要 AS 摘要,A.借方金额 AS 借方金额,A.贷方金额 AS 贷方金额 FROM [;DATABASE=" & AccFile & ";pwd=DATABASE_PASSWORD].出纳账簿 AS A INNER JOIN [;DATABASE=" & AccFile & ";pwd=DATABASE_PASSWORD].账户管理 AS B ON A.账户名称=B.账户名称", NewCon)
                             Cmd.ExecuteNonQuery()
-                            ConYZD.Close()
+                            OldCon.Close()
                             NewCon.Close()
                             Frm进度条.ProgressBar1.Value = 100
                             Frm进度条.Close()
