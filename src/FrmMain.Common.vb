@@ -19,7 +19,7 @@ Partial Public Class FrmMain
             MySelItem.Cols.Count = 1
             MySelItem.Rows.Count = 4
             Dim Items() As String = {"票据打印", "票据管理", "出纳管理", "系统管理"}
-            For i As Integer = 0 To 3
+            For i As Integer = 0 To Items.Length - 1
                 MySelItem.Item(i, 0) = Items(i)
             Next
             Panel1.BringToFront()

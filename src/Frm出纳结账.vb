@@ -47,11 +47,11 @@ Public Class Frm出纳结账
                     End If
 
                     '更新“账套设置”表的“当前期间”项中日期数据
-                    Cmd = New OleDb.OleDbCommand("UPDATE 账套设置 SET 当前期间='" & Format(当前期间.AddMonths(1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
+                    Cmd = New OleDb.OleDbCommand("UPDATE 账套设置 SET 当前期间='" & Format(当前期间.AddMonths(1), "yyyy年MM月") & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
                     '当前期间为结账后的期间
-                    FrmMdi.当前期间.Text = Format(当前期间.AddMonths(1), "yyyy年MM月").ToString
+                    FrmMdi.当前期间.Text = Format(当前期间.AddMonths(1), "yyyy年MM月")
 
                     MsgBox("结账成功！", MsgBoxStyle.Information)
 
@@ -65,11 +65,11 @@ Public Class Frm出纳结账
                     End If
 
                     '更新“账套设置”表的“当前期间”项中日期数据
-                    Cmd = New OleDb.OleDbCommand("UPDATE 账套设置 SET 当前期间='" & Format(当前期间.AddMonths(-1), "yyyy年MM月").ToString & "'", FrmLogin.SystemCon)
+                    Cmd = New OleDb.OleDbCommand("UPDATE 账套设置 SET 当前期间='" & Format(当前期间.AddMonths(-1), "yyyy年MM月") & "'", FrmLogin.SystemCon)
                     Cmd.ExecuteNonQuery()
 
                     '当前期间为反结账后的期间
-                    FrmMdi.当前期间.Text = Format(当前期间.AddMonths(-1), "yyyy年MM月").ToString
+                    FrmMdi.当前期间.Text = Format(当前期间.AddMonths(-1), "yyyy年MM月")
 
                     MsgBox("反结账成功！", MsgBoxStyle.Information)
             End Select

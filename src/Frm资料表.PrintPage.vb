@@ -17,7 +17,7 @@ Partial Public Class Frm资料表
         Try
             Dim CellWidth As Int32 = 0
             Dim RowEnd As Integer = 0
-            Dim s As Double
+            Dim RowsLeft As Double
             If (e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages) And (e.PageSettings.PrinterSettings.FromPage > PageNo) Then
                 ' Lays out the pages before FromPage without drawing, so the first printed page
                 ' resumes at the right rows and columns and shows the right number. With PageNo 1
@@ -30,11 +30,11 @@ Partial Public Class Frm资料表
                     '再求每页(页数>=2)可以放下几行
                     '对于一个有M列(M>0)的表标，先求第一页(页数<2)可以放下几列
                     '再求每页(页数>=2)可以放下几列
-                    s = Me.C1FlexGrid1.Rows.Count - RowBegin
+                    RowsLeft = Me.C1FlexGrid1.Rows.Count - RowBegin
                     ' 140 units are kept for the title, header lines and footer. With a margin
                     ' height of 900 and a row size of 20, (900 - 140) / 20 = 38 grid rows fit,
                     ' header row included.
-                    If s <= (e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize Then
+                    If RowsLeft <= (e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize Then
                         RowEnd = Me.C1FlexGrid1.Rows.Count - RowBegin
                     Else
                         RowEnd = CInt((e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize)
@@ -76,8 +76,8 @@ Partial Public Class Frm资料表
             '再求每页(页数>=2)可以放下几行
             '对于一个有M列(M>0)的表标，先求第一页(页数<2)可以放下几列
             '再求每页(页数>=2)可以放下几列
-            s = Me.C1FlexGrid1.Rows.Count - RowBegin
-            If s <= (e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize Then
+            RowsLeft = Me.C1FlexGrid1.Rows.Count - RowBegin
+            If RowsLeft <= (e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize Then
                 RowEnd = Me.C1FlexGrid1.Rows.Count - RowBegin
             Else
                 RowEnd = CInt((e.MarginBounds.Height - 140) / Me.C1FlexGrid1.Rows.DefaultSize)
@@ -176,13 +176,13 @@ Partial Public Class Frm资料表
             e.Graphics.DrawString("【Aisino软件】", New System.Drawing.Font("宋体", 9, System.Drawing.FontStyle.Regular), System.Drawing.Brushes.Black, New System.Drawing.Rectangle(e.PageSettings.Margins.Left, e.PageSettings.Margins.Top + RowEnd * Me.C1FlexGrid1.Rows.DefaultSize + 70, e.MarginBounds.Width, 30), RightAlign)
             ' NewPage is set only when columns or rows remain. Without it this is the last page,
             ' and its number is shown as the page count.
-            If True = Not NewPage Then
+            If Not NewPage Then
                 Me.Frm打印预览.PageCount.Text = PageNo
                 e.HasMorePages = False
-            ElseIf True = (e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages And e.PageSettings.PrinterSettings.ToPage <= PageNo) Then
+            ElseIf e.PageSettings.PrinterSettings.PrintRange = PrintRange.SomePages And e.PageSettings.PrinterSettings.ToPage <= PageNo Then
                 Me.Frm打印预览.PageCount.Text = PageNo
                 e.HasMorePages = False
-            ElseIf True = NewPage Then
+            ElseIf NewPage Then
                 NewPage = False
                 e.HasMorePages = True
                 ' The increment comes after drawing, so the next page shows the next number.
